@@ -238,6 +238,9 @@ Partial Public Class FMmain
         ' last and is the one selected.
         T窓タブ.TabPages.Remove(TP0)
         T窓タブ.TabPages.Insert(T窓タブ.TabPages.Count, TP0)
+        ' Mono shows a page only when the selected index changes, and the remove above can leave it
+        ' on the new page unshown, so the add tab is selected first.
+        T窓タブ.SelectedTab = TP0
         T窓タブ.SelectTab(T窓タブ.TabPages.Count - 2)
         Return 現在の時刻
     End Function
