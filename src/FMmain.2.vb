@@ -40,6 +40,7 @@ Partial Public Class FMmain
         ' is loaded.
         CheckWebView2Runtime()
 
+        コマンドタグファイル読込()
         ファイルコマンド_読込_爆設定開く()
 
         俺の設定.ヌル回避()

@@ -166,6 +166,23 @@ Partial Public Class FMmain
 
     End Sub
 
+    ''' <summary>
+    ''' CTAG.SET in the settings folder is used instead of TAG.SET; without either, the built-in
+    ''' values of タグアドクラス stay. A field the file leaves out keeps its built-in value.
+    ''' </summary>
+    Public Sub コマンドタグファイル読込()
+        For Each ファイル名 As String In {"CTAG.SET", "TAG.SET"}
+            Dim 保存先 As String = Path.Combine(パス_ファイル_マイドキュ内_設定保存先(), ファイル名)
+            If 判定_ファイルは存在します(保存先) Then
+                Dim 読込 As New XmlSerializer(GetType(タグアドクラス))
+                Dim sr As New System.IO.StreamReader(保存先, System.Text.Encoding.GetEncoding("shift_jis"))
+                共通.モジュタグ = CType(読込.Deserialize(sr), タグアドクラス)
+                sr.Close()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
     Private Sub デフォルトタグ読込ToolStripMenuItem_Click(ByVal sender As System.Object,
                                                            ByVal e As System.EventArgs)
         コマンドデフォルトタグファイル読込()

@@ -104,11 +104,12 @@ Namespace Microsoft.Web.WebView2.WinForms
             End If
         End Function
 
-        Public Function ExecuteScriptAsync(script As String) As Task(Of String)
-            If script.Trim() = "document.documentElement.outerHTML" Then
-                Return Task.FromResult(System.Web.HttpUtility.JavaScriptStringEncode(CoreWebView2.Document, True))
-            End If
-            Return Task.FromResult("null")
+        ''' <summary>Answers on a later turn of the UI message loop, as the browser does.</summary>
+        Public Async Function ExecuteScriptAsync(script As String) As Task(Of String)
+            Dim document As String = CoreWebView2.Document
+            Await Task.Yield()
+            If script.Trim() = "document.documentElement.outerHTML" Then Return System.Web.HttpUtility.JavaScriptStringEncode(document, True)
+            Return "null"
         End Function
 
         Public ReadOnly Property CanGoBack As Boolean

@@ -1,0 +1,127 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's own windows for the tests: an empty data folder, the stand-in site and a
+''' message loop in which the program's message boxes, input boxes and dialogs are answered.
+''' </summary>
+Friend Module テスト補助
+
+    Friend ReadOnly アプリフォルダ As String = alraro.宣言.パス_フォルダ_マイドキュ内アプリ().ToUpper
+    ''' <summary>The texts of the message boxes the program showed, in order.</summary>
+    Friend ReadOnly 表示メッセージ As New List(Of String)
+    ''' <summary>Answers for the next message boxes ("Yes", "No") and input boxes (the text typed).</summary>
+    Friend ReadOnly 応答 As New Queue(Of String)
+    ''' <summary>Called for each of the program's own modal dialogs while it is shown.</summary>
+    Friend ダイアログ操作 As Action(Of Form)
+
+    Private WithEvents 見張り As System.Windows.Forms.Timer
+    Private サイト As Process
+    Friend サイトポート As Integer
+
+    ''' <summary>Empties the data folder and starts the main window as the program does, with its first tab.</summary>
+    Friend Function 起動(Optional データを消す As Boolean = True) As alraro.FMmain
+        If データを消す AndAlso Directory.Exists(アプリフォルダ) Then Directory.Delete(アプリフォルダ, True)
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        表示メッセージ.Clear()
+        応答.Clear()
+        ダイアログ操作 = Nothing
+        ' A timer fires on the thread that started it, and each test may run on another thread.
+        If 見張り IsNot Nothing Then 見張り.Dispose()
+        見張り = New System.Windows.Forms.Timer With {.Interval = 100}
+        見張り.Start()
+        alraro.共通.モジュタグ = New alraro.タグアドクラス
+        Dim 窓 As New alraro.FMmain()
+        窓.Show()
+        待つ(Function() 窓.窓リスト.Count = 1 AndAlso 窓.窓リスト(0).表示準備完了)
+        Return 窓
+    End Function
+
+    ''' <summary>Runs the message loop until the condition holds; fails after the time limit.</summary>
+    Friend Sub 待つ(条件 As Func(Of Boolean), Optional 秒 As Integer = 30)
+        Dim 期限 As DateTime = DateTime.Now.AddSeconds(秒)
+        Do Until 条件()
+            If DateTime.Now > 期限 Then Throw New TimeoutException("condition not met in " & 秒 & " s")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Private Sub 見張り_Tick(sender As Object, e As EventArgs) Handles 見張り.Tick
+        For Each 窓 As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not 窓.Modal OrElse 窓.DialogResult <> DialogResult.None Then Continue For
+            Dim 本文 As FieldInfo = 窓.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If 本文 IsNot Nothing Then
+                表示メッセージ.Add(CStr(本文.GetValue(窓)))
+                窓.DialogResult = If(応答.Count > 0, CType([Enum].Parse(GetType(DialogResult), 応答.Dequeue()), DialogResult), DialogResult.OK)
+            ElseIf 窓.GetType() Is GetType(Form) Then
+                Dim 入力 As TextBox = 窓.Controls.OfType(Of TextBox).First()
+                入力.Text = If(応答.Count > 0, 応答.Dequeue(), "")
+                窓.DialogResult = DialogResult.OK
+            ElseIf ダイアログ操作 IsNot Nothing Then
+                ダイアログ操作(窓)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Starts the stand-in site on a free port once and writes a CTAG.SET naming it.</summary>
+    Friend Sub サイト準備()
+        If サイト Is Nothing Then
+            Dim 空き As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            空き.Start()
+            サイトポート = CType(空き.LocalEndpoint, Net.IPEndPoint).Port
+            空き.Stop()
+            Dim 場所 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "site.exe")
+            サイト = Process.Start(New ProcessStartInfo("mono", """" & 場所 & """ " & サイトポート) With {.UseShellExecute = False})
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() サイト.Kill()
+            Dim 期限 As DateTime = DateTime.Now.AddSeconds(20)
+            Do
+                Try
+                    Using 接続 As New Net.WebClient()
+                        接続.DownloadString(サイトアドレス())
+                    End Using
+                    Exit Do
+                Catch ex As Net.WebException When DateTime.Now < 期限
+                    Thread.Sleep(200)
+                End Try
+            Loop
+        End If
+        Dim 設定 As String = alraro.宣言.パス_ファイル_マイドキュ内_設定保存先()
+        Directory.CreateDirectory(設定)
+        Dim b As String = サイトアドレス()
+        Dim xml As String = "<?xml version=""1.0"" encoding=""shift_jis""?><タグアドクラス>" &
+            "<アド00爆サイアドレス>" & b & "</アド00爆サイアドレス>" &
+            "<アド05エリアトップ>" & b & "areatop/acode=</アド05エリアトップ>" &
+            "<アド06エリアヘッダー>" & b & "areaheader/acode=</アド06エリアヘッダー>" &
+            "<アド07エリアメニュー>" & b & "areamenu/acode=</アド07エリアメニュー>" &
+            "<アド08エリアメイン>" & b & "areamain/acode=</アド08エリアメイン>" &
+            "<アド09掲示板>" & b & "thr_tl/acode=</アド09掲示板>" &
+            "<アド10スレッド>" & b & "thr_res/acode=</アド10スレッド>" &
+            "<アド11個別レス>" & b & "thr_res_show/acode=</アド11個別レス>" &
+            "<アド16ぐぐる>http://localhost:" & サイトポート & "/search?q=</アド16ぐぐる>" &
+            "<タグ整正2後>&lt;a href=""" & b & "thr_res</タグ整正2後></タグアドクラス>"
+        File.WriteAllText(Path.Combine(設定, "CTAG.SET"), xml, Text.Encoding.GetEncoding("shift_jis"))
+    End Sub
+
+    Friend Function サイトアドレス() As String
+        Return "http://127.0.0.1:" & サイトポート & "/"
+    End Function
+
+    ''' <summary>A thread address of the stand-in, as its board pages link it.</summary>
+    Friend Function スレッドアドレス(地域 As String, 板1 As String, 板2 As String, スレ As String) As String
+        Return サイトアドレス() & "thr_res/acode=" & 地域 & "/ctgid=" & 板1 & "/bid=" & 板2 & "/tid=" & スレ & "/tp=1/"
+    End Function
+
+    ''' <summary>Types an address into the current tab's address bar and presses Enter.</summary>
+    Friend Sub アドレス入力(窓 As alraro.FMmain, アドレス As String)
+        Dim ブラ As alraro.Wブラウザコントロール = 窓.取得現在ブラウザ()
+        ブラ.Tアドレス.Text = アドレス
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ブラ.Tアドレス, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+    End Sub
+
+    ''' <summary>Clicks a button or menu item of a form as the user does.</summary>
+    Friend Sub クリック(部品 As Object)
+        部品.PerformClick()
+    End Sub
+
+End Module
