@@ -19,9 +19,10 @@ Friend Module テスト補助
     Private サイト As Process
     Friend サイトポート As Integer
 
-    ''' <summary>Empties the data folder and starts the main window as the program does, with its first tab.</summary>
-    Friend Function 起動(Optional データを消す As Boolean = True) As alraro.FMmain
+    ''' <summary>Empties the data folder, points the program at the stand-in site when asked, and starts the main window as the program does, with its first tab.</summary>
+    Friend Function 起動(Optional サイトを使う As Boolean = False, Optional データを消す As Boolean = True) As alraro.FMmain
         If データを消す AndAlso Directory.Exists(アプリフォルダ) Then Directory.Delete(アプリフォルダ, True)
+        If サイトを使う Then サイト準備()
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         表示メッセージ.Clear()
         応答.Clear()
@@ -72,8 +73,8 @@ Friend Module テスト補助
             サイトポート = CType(空き.LocalEndpoint, Net.IPEndPoint).Port
             空き.Stop()
             Dim 場所 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "site.exe")
-            サイト = Process.Start(New ProcessStartInfo("mono", """" & 場所 & """ " & サイトポート) With {.UseShellExecute = False})
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() サイト.Kill()
+            サイト = Process.Start(New ProcessStartInfo("mono", """" & 場所 & """ " & サイトポート) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() サイト.Kill()
             Dim 期限 As DateTime = DateTime.Now.AddSeconds(20)
             Do
                 Try

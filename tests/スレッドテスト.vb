@@ -1,0 +1,114 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>Threads of the stand-in site: download, the previous/next walk, reply search (jobs 11, 12, 14).</summary>
+Public Class スレッドテスト
+
+    Private Shared ReadOnly sjis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
+
+    ''' <summary>Opens a thread of the stand-in in the current tab and waits for its og title.</summary>
+    Friend Shared Function スレッドを開く(窓 As alraro.FMmain, スレ As String, 題 As String) As alraro.ホムペクラス
+        アドレス入力(窓, スレッドアドレス(If(スレ = "5001", "3", "7"), If(スレ = "5001", "104", "103"), If(スレ = "5001", "202", "301"), スレ))
+        待つ(Function() CType(窓.取得現在ホムペ(), alraro.ホムペクラス).タイトル = 題)
+        Return 窓.取得現在ホムペ()
+    End Function
+
+    Private Shared Function レス番号(html As String) As List(Of Integer)
+        Return Regex.Matches(html, "id=""res(\d+)""><hr><dt>").Cast(Of Match).Select(Function(m) CInt(m.Groups(1).Value)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub ダウンロードで全ページのレスが保存され二回目は最後のレスのページから読む()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            Dim ホムペ = スレッドを開く(窓, "5001", "東京のラーメン屋を語ろう")
+            クリック(窓.ToolStripButton8)
+            Dim 全部 As String = File.ReadAllText(ホムペ.ファイルパスHTM(), sjis)
+            Assert.Equal(Enumerable.Range(1, 120).ToList(), レス番号(全部))
+            Assert.Equal(12, Regex.Matches(全部, "<div class=""tooltip2""><a href=""[^""]*"">&gt;&gt;\d+</a></span><div class=""description2"">").Count)
+            Assert.DoesNotContain("data-tipso", 全部)
+            Assert.True(File.Exists(ホムペ.ファイルパスバイナリ()))
+            待つ(Function() 窓.取得現在ブラウザ().現在表示中のHTMファイルパス() = ホムペ.ファイルパスHTM())
+            Assert.Equal("(120)東京のラーメン屋を語ろう", 窓.TVスレッド.Nodes(0).Nodes(0).Text)
+
+            Dim 読み直し = ホムペ.取得既存スレッド()
+            Assert.Equal(3, 読み直し.開始ページ())
+            クリック(窓.ToolStripButton8)
+            Assert.Equal({120}, レス番号(File.ReadAllText(ホムペ.ファイルパス最新HTM(), sjis)))
+            待つ(Function() 窓.取得現在ブラウザ().現在表示中のHTMファイルパス() = ホムペ.ファイルパス最新HTM())
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub スレッドでないページのダウンロードはメッセージだけ()
+        Dim 窓 = 起動()
+        Try
+            クリック(窓.ToolStripButton8)
+            Assert.Equal({"スレッドではありません"}, 表示メッセージ)
+            Assert.False(Directory.Exists(alraro.宣言.パス_フォルダ_マイドキュ内_バイナリ保存先()))
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 前スレ次スレ探すは三つのスレを一度ずつ見つけてグループにする()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            スレッドを開く(窓, "6002", "大阪の天気スレ２")
+            ダイアログ操作 = Sub(f)
+                               Dim 取得 = TryCast(f, alraro.一括取得フォームクラス)
+                               If 取得 IsNot Nothing AndAlso 取得.Bダウンボタン.Visible Then 取得.Bダウンボタン.PerformClick()
+                           End Sub
+            応答.Enqueue("天気まとめ")
+            応答.Enqueue("No")
+            クリック(窓.ToolStripButton9)
+            Dim グループ = 窓.俺の設定.リスト参照グループ().Single(Function(g) g.タイトル = "天気まとめ")
+            Assert.Equal({"大阪の天気スレ", "大阪の天気スレ２", "大阪の天気スレ３"}, グループ.俺のホムペリスト.Select(Function(h) h.タイトル).OrderBy(Function(t) t).ToArray())
+            Assert.Equal({"登録したスレッドを全部ダウンロードしますか？" & vbCrLf & "大変時間がかかる場合が多いです"}, 表示メッセージ)
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub レス検索は必ず含む語を全部含み除外語を含まないレスだけを新しいタブに出す()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            スレッドを開く(窓, "5001", "東京のラーメン屋を語ろう")
+            クリック(窓.ToolStripButton8)
+            クリック(窓.BTN検索)
+            窓.TBあんど.Text = "ラーメン　新宿"
+            窓.TB除外.Text = "醤油"
+            クリック(窓.Button1)
+            Assert.Equal(3, 窓.T窓タブ.TabPages.Count)
+            待つ(Function() 窓.取得現在ブラウザ().表示準備完了 AndAlso 窓.取得現在ブラウザ().現在表示中のHTMファイルパス().EndsWith("検索結果.htm"))
+            Dim 結果 As String = File.ReadAllText(窓.取得現在ブラウザ().現在表示中のHTMファイルパス(), sjis)
+            Dim ブロック = 結果.Split({"<div class=""article res_list_article"""}, StringSplitOptions.None).Skip(1).ToList()
+            Assert.All(ブロック, Sub(b)
+                                  Assert.Contains("新宿", b)
+                                  Assert.Contains("ラーメン", b)
+                                  Assert.DoesNotContain("醤油", b)
+                              End Sub)
+            Assert.Equal({18, 36, 78, 102}, レス番号(結果))
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub スレッドがなければレス検索はメッセージを出す()
+        Dim 窓 = 起動()
+        Try
+            クリック(窓.BTN検索)
+            窓.TBあんど.Text = "ラーメン"
+            クリック(窓.Button1)
+            Assert.Equal({"検索スレッドがありません"}, 表示メッセージ)
+            Assert.Equal(2, 窓.T窓タブ.TabPages.Count)
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+End Class
