@@ -483,6 +483,18 @@ Partial Public Class FMmain
         End If
     End Sub
 
+    Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs) Handles ToolStripButton14.Click
+        リストコマンド削除スレッド()
+    End Sub
+
+    Sub リストコマンド削除スレッド()
+        Dim 心 = MsgBox("スレッド履歴を削除しますか？", MsgBoxStyle.YesNo, "確認")
+        If 心 = vbYes Then
+            俺の設定.リスト全削除スレッド()
+            画面更新コントロール()
+        End If
+    End Sub
+
     Private Sub ToolStripButton19_Click(sender As Object, e As EventArgs)
         リストコマンドレス数表示()
 
@@ -711,6 +723,10 @@ Partial Public Class FMmain
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        コマンド検索実行グループから()
+    End Sub
+
+    Private Sub グループから検索ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles グループから検索ToolStripMenuItem.Click
         コマンド検索実行グループから()
     End Sub
 

@@ -334,6 +334,17 @@ Public Class リストクラス
 
     End Sub
 
+    Friend Sub リスト削除グループ(引ホムペ As ホムペクラス)
+
+        For Each g As グループクラス In リストグループ
+            For i As Integer = g.俺のホムペリスト.Count - 1 To 0 Step -1
+                Dim s As ホムペクラス = g.俺のホムペリスト(i)
+                If s.識別記号 = 引ホムペ.識別記号 Then g.俺のホムペリスト.RemoveAt(i)
+            Next
+        Next
+
+    End Sub
+
     Friend Sub リスト削除板(引ホムペ As ホムペクラス)
 
         For i As Integer = リスト地域.Count - 1 To 0 Step -1

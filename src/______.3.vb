@@ -124,7 +124,7 @@ Public Class 爆設定クラス
 
     End Sub
     Friend Sub リスト削除グループ(引ホムペ As ホムペクラス)
-
+        マイリスト.リスト削除グループ(引ホムペ)
     End Sub
 
     Friend Sub リスト全削除ウェブ履歴()

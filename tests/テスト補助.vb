@@ -120,6 +120,13 @@ Friend Module テスト補助
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ブラ.Tアドレス, {New KeyPressEventArgs(ChrW(Keys.Enter))})
     End Sub
 
+    ''' <summary>Presses the mouse on a list and clicks one of its nodes, as the user does.</summary>
+    Friend Sub ノードクリック(ツリー As TreeView, ノード As TreeNode, ボタン As MouseButtons)
+        Dim 呼ぶ = Sub(名前 As String, 引数 As Object) GetType(TreeView).GetMethod(名前, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ツリー, {引数})
+        呼ぶ("OnMouseDown", New MouseEventArgs(ボタン, 1, 0, 0, 0))
+        呼ぶ("OnNodeMouseClick", New TreeNodeMouseClickEventArgs(ノード, ボタン, 1, 0, 0))
+    End Sub
+
     ''' <summary>Clicks a button or menu item of a form as the user does.</summary>
     Friend Sub クリック(部品 As Object)
         部品.PerformClick()
