@@ -1,8 +1,9 @@
 #!/usr/bin/env bash
 # Starts alraro as its users run it, with the stand-ins of this folder: builds if needed, registers
 # the stand-in WebView2 runtime, starts the stand-in site on a free local port and writes a CTAG.SET
-# naming it into the program's settings folder, then runs the program under Mono (under Xvfb when
-# no DISPLAY is set). The stand-ins stop when the program exits.
+# naming it into the program's settings folder, starts the stand-in mail server on port 2525, then
+# runs the program under Mono (under Xvfb when no DISPLAY is set). The stand-ins stop when the
+# program exits.
 set -eo pipefail
 source "$(dirname "$0")/env.sh"
 free_port() {
@@ -13,7 +14,12 @@ free_port() {
 site_port=$(free_port)
 mono "$root/stubs/site/bin/Debug/net48/site.exe" "$site_port" > /dev/null &
 site_pid=$!
-trap 'kill $site_pid 2>/dev/null' EXIT
+# The stand-in mail server: host localhost, port 2525, user and sender alraro@localhost, password
+# alraro; the mails it accepts land in stubs/smtp/bin/mail as .eml files.
+cert-sync --user "$cert_dir/cert.pem" > /dev/null
+mono "$root/stubs/smtp/bin/Debug/net48/smtp.exe" 2525 alraro@localhost alraro "$root/stubs/smtp/bin/mail" "$cert_dir/cert.pfx" > /dev/null &
+smtp_pid=$!
+trap 'kill $site_pid $smtp_pid 2>/dev/null' EXIT
 # The program keeps its data in the upper-cased $HOME/爆サイ専用ブラウザ.
 settings="${HOME^^}/爆サイ専用ブラウザ/設定"
 mkdir -p "$settings"

@@ -8,6 +8,8 @@ log=$(mktemp)
 # The tests' own home: the program keeps its data in the upper-cased $HOME/爆サイ専用ブラウザ.
 export HOME=/tmp/alraro-tests-home
 mkdir -p "$HOME"
+# Mono trusts the stand-in mail server's certificate once it is in this HOME's store.
+cert-sync --user "$cert_dir/cert.pem" > /dev/null
 status=0
 xvfb-run -a -s "-screen 0 1400x1000x24" mono "$runner" "$root/tests/bin/Debug/net48/alraro.Tests.dll" -noshadow 2>&1 | tee "$log" || status=$?
 line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$log" | tail -1)

@@ -16,6 +16,7 @@ Friend Module テスト補助
     Friend ダイアログ操作 As Action(Of Form)
 
     Private WithEvents 見張り As System.Windows.Forms.Timer
+    Private ReadOnly 操作中 As New HashSet(Of Form)
     Private サイト As Process
     Friend サイトポート As Integer
 
@@ -59,33 +60,42 @@ Friend Module テスト補助
                 Dim 入力 As TextBox = 窓.Controls.OfType(Of TextBox).First()
                 入力.Text = If(応答.Count > 0, 応答.Dequeue(), "")
                 窓.DialogResult = DialogResult.OK
-            ElseIf ダイアログ操作 IsNot Nothing Then
-                ダイアログ操作(窓)
+            ElseIf ダイアログ操作 IsNot Nothing AndAlso 操作中.Add(窓) Then
+                ' Run outside the tick, so that message boxes the action opens are answered too.
+                Dim 対象 As Form = 窓
+                窓.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        ダイアログ操作(対象)
+                                                    Finally
+                                                        操作中.Remove(対象)
+                                                    End Try
+                                                End Sub))
             End If
         Next
     End Sub
 
+    Private Function 空きポート() As Integer
+        Dim 空き As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        空き.Start()
+        Dim 番号 As Integer = CType(空き.LocalEndpoint, Net.IPEndPoint).Port
+        空き.Stop()
+        Return 番号
+    End Function
+
+    ''' <summary>Runs a stand-in program of stubs/ until the tests end; it is ready once it has printed its first line.</summary>
+    Private Function 代替起動(名前 As String, 引数 As String) As Process
+        Dim 場所 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, 名前)
+        Dim 代替 = Process.Start(New ProcessStartInfo("mono", """" & 場所 & """ " & 引数) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() 代替.Kill()
+        代替.StandardOutput.ReadLine()
+        Return 代替
+    End Function
+
     ''' <summary>Starts the stand-in site on a free port once and writes a CTAG.SET naming it.</summary>
     Friend Sub サイト準備()
         If サイト Is Nothing Then
-            Dim 空き As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-            空き.Start()
-            サイトポート = CType(空き.LocalEndpoint, Net.IPEndPoint).Port
-            空き.Stop()
-            Dim 場所 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "site.exe")
-            サイト = Process.Start(New ProcessStartInfo("mono", """" & 場所 & """ " & サイトポート) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() サイト.Kill()
-            Dim 期限 As DateTime = DateTime.Now.AddSeconds(20)
-            Do
-                Try
-                    Using 接続 As New Net.WebClient()
-                        接続.DownloadString(サイトアドレス())
-                    End Using
-                    Exit Do
-                Catch ex As Net.WebException When DateTime.Now < 期限
-                    Thread.Sleep(200)
-                End Try
-            Loop
+            サイトポート = 空きポート()
+            サイト = 代替起動("site.exe", サイトポート.ToString())
         End If
         Dim 設定 As String = alraro.宣言.パス_ファイル_マイドキュ内_設定保存先()
         Directory.CreateDirectory(設定)
@@ -103,6 +113,27 @@ Friend Module テスト補助
             "<タグ整正2後>&lt;a href=""" & b & "thr_res</タグ整正2後></タグアドクラス>"
         File.WriteAllText(Path.Combine(設定, "CTAG.SET"), xml, Text.Encoding.GetEncoding("shift_jis"))
     End Sub
+
+    Private メール As Process
+    Private メールポート As Integer
+    Friend ReadOnly メール置場 As String = Path.Combine(Path.GetTempPath(), "alraro-tests-mail")
+
+    ''' <summary>Starts the stand-in mail server (account alraro@localhost, password alraro) once, empties its mail folder and returns its port.</summary>
+    Friend Function メール準備() As Integer
+        If Directory.Exists(メール置場) Then Array.ForEach(Directory.GetFiles(メール置場), AddressOf File.Delete)
+        If メール Is Nothing Then
+            メールポート = 空きポート()
+            Dim 証明書 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "smtp", "bin", "cert", "cert.pfx")
+            メール = 代替起動("smtp.exe", メールポート & " alraro@localhost alraro """ & メール置場 & """ """ & 証明書 & """")
+        End If
+        Return メールポート
+    End Function
+
+    ''' <summary>The mails the stand-in accepted, as received, oldest first.</summary>
+    Friend Function 届いたメール() As String()
+        If Not Directory.Exists(メール置場) Then Return {}
+        Return Directory.GetFiles(メール置場, "*.eml").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
 
     Friend Function サイトアドレス() As String
         Return "http://127.0.0.1:" & サイトポート & "/"
