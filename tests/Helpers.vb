@@ -7,6 +7,17 @@ Imports System.Threading
 ''' </summary>
 Friend Module テスト補助
 
+    ''' <summary>
+    ''' The 設定初期化 test runs this assembly as its own process, since the program ends the process there.
+    ''' </summary>
+    Sub Main(引数 As String())
+        If 引数.Length = 1 AndAlso 引数(0) = "設定初期化" Then
+            Dim 窓 = 起動(データを消す:=False)
+            応答.Enqueue("Yes")
+            クリック(窓.設定初期化ToolStripMenuItem)
+        End If
+    End Sub
+
     Friend ReadOnly アプリフォルダ As String = alraro.宣言.パス_フォルダ_マイドキュ内アプリ().ToUpper
     ''' <summary>The texts of the message boxes the program showed, in order.</summary>
     Friend ReadOnly 表示メッセージ As New List(Of String)
