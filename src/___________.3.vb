@@ -80,12 +80,13 @@ Public Class スレッド選択ダイアログ
         If 引リスト.Count > 0 Then
             For Each TN As TreeNode In 標準.GetAllNodes(TV.Nodes)
                 Dim ホムペ As ホムペクラス = TN.Tag
+                ' The root node has no Tag, so this skips it.
+                If IsNothing(ホムペ) Then Continue For
                 For Each 仮 As スレッドクラス In 引リスト
                     If 仮.俺のホムペ.識別記号 = ホムペ.識別記号 Then TN.Checked = True
                 Next
             Next
         End If
-        Call 画面更新
     End Sub
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click

@@ -98,6 +98,35 @@ Public Class スレッドテスト
     End Sub
 
     <Fact>
+    Public Sub ダウンロードから検索は前回のスレッドに印を付けて選ばせ再検索は前回のスレッドで探す()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            スレッドテスト.スレッドを開く(窓, "6001", "大阪の天気スレ")
+            クリック(窓.ToolStripButton8)
+            クリック(窓.BTN検索)
+            窓.TBあんど.Text = "18度"
+            クリック(窓.Button1)
+            Dim 印 As New List(Of Boolean)
+            ダイアログ操作 = Sub(f)
+                               Dim 選択 = TryCast(f, alraro.スレッド選択ダイアログ)
+                               If 選択 Is Nothing Then Return
+                               印.AddRange(選択.TV.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Checked))
+                               選択.Button2.PerformClick()
+                           End Sub
+            クリック(窓.Button3)
+            Assert.Equal({True}, 印)
+            窓.TBあんど.Text = "19度"
+            クリック(窓.B再検索)
+            Dim 結果 = Directory.GetFiles(alraro.宣言.パス_フォルダ_マイドキュ内_HTML保存先(), "*検索結果.htm").Select(Function(f) File.ReadAllText(f, sjis)).ToList()
+            Assert.Equal(3, 結果.Count)
+            Assert.Equal(2, 結果.Where(Function(r) r.Contains("今日の大阪は晴れ、18度くらい")).Count())
+            Assert.Single(結果, Function(r) r.Contains("今日の大阪は晴れ、19度くらい"))
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub スレッドがなければレス検索はメッセージを出す()
         Dim 窓 = 起動()
         Try
