@@ -12,7 +12,7 @@ mkdir -p "$HOME"
 cert-sync --user "$cert_dir/cert.pem" > /dev/null
 status=0
 xvfb-run -a -s "-screen 0 1400x1000x24" mono "$runner" "$root/tests/bin/Debug/net48/alraro.Tests.exe" -noshadow 2>&1 | tee "$log" || status=$?
-line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$log" | tail -1)
+line=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$log" | tail -1 || true)
 total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line"); errors=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line")
 failed=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line"); skipped=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$line")
 rm -f "$log"
