@@ -11,12 +11,13 @@ key="$MONO_REGISTRY_PATH/LocalMachine/software/wow6432node/microsoft/edgeupdate/
 mkdir -p "$key"
 printf '<values>\n<value name="pv" type="string">1.0.0</value>\n</values>\n' > "$key/values.xml"
 # The stand-in mail server's certificate for localhost, made once. Mono's TLS reads a PKCS#12 file
-# only with the old ciphers.
+# only with the old ciphers. Mono's store files a certificate by its subject, so each one made gets
+# a subject of its own, to stand beside those trusted before.
 cert_dir="$root/stubs/smtp/bin/cert"
 if [ ! -f "$cert_dir/cert.pfx" ]; then
   mkdir -p "$cert_dir"
   openssl req -x509 -newkey rsa:2048 -nodes -keyout "$cert_dir/key.pem" -out "$cert_dir/cert.pem" -days 3650 \
-    -subj "/CN=localhost" -addext "subjectAltName=DNS:localhost,IP:127.0.0.1" 2> /dev/null
+    -subj "/O=alraro stand-in $(date +%s%N)/CN=localhost" -addext "subjectAltName=DNS:localhost,IP:127.0.0.1" 2> /dev/null
   openssl pkcs12 -export -in "$cert_dir/cert.pem" -inkey "$cert_dir/key.pem" -out "$cert_dir/cert.pfx" -passout pass: \
     -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1
 fi

@@ -99,6 +99,21 @@ Public Class リストテスト
     End Sub
 
     <Fact>
+    Public Sub 左クリックはログのあるスレッドをダウンロードして保存ページを新しいタブに出す()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            Dim スレ = スレッドテスト.スレッドを開く(窓, "6003", "大阪の天気スレ３")
+            クリック(窓.ToolStripButton8)
+            ノードクリック(窓.TVスレッド, 窓.TVスレッド.Nodes(0).Nodes(0), MouseButtons.Left)
+            Assert.Equal(3, 窓.T窓タブ.TabPages.Count)
+            待つ(Function() 窓.取得現在ブラウザ().表示準備完了 AndAlso 窓.取得現在ブラウザ().現在表示中のHTMファイルパス() = スレ.ファイルパス最新HTM())
+            Assert.Equal("(4)大阪の天気スレ３", 窓.TVスレッド.Nodes(0).Nodes(0).Text)
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 新グループ作成はダウンロード済みからもウェブ履歴からも名前を付けて作る()
         Dim 窓 = 起動()
         Try

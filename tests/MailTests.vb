@@ -24,6 +24,10 @@ Public Class メールテスト
             ダイアログ操作 = Sub(f)
                                Dim 設定 = TryCast(f, alraro.設定ダイアログ)
                                If 設定 Is Nothing Then Return
+                               If 試行.Count = 2 Then
+                                   設定.Close()
+                                   Return
+                               End If
                                試行.Add(窓.俺の設定.判定送信テスト成功済み)
                                設定.TB1ホスト.Text = "localhost"
                                設定.TB2ポート.Text = ポート.ToString()

@@ -48,7 +48,11 @@ Public Class 起動テスト
         グループ.タイトル = "保存グループ"
         窓.俺の設定.グループ追加(グループ)
         窓.俺の設定.GM1ホスト = "127.0.0.1"
+        Dim 保存先 As String = alraro.宣言.パス_フォルダ_マイドキュ内_HTML保存先()
+        Directory.CreateDirectory(保存先)
+        File.WriteAllText(Path.Combine(保存先, "スレID1-2-3-4.htm"), "")
         窓.Close()
+        Assert.Empty(Directory.GetFiles(保存先))
 
         Dim 次 = 起動(データを消す:=False)
         Try
