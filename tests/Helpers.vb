@@ -169,6 +169,12 @@ Friend Module テスト補助
         呼ぶ("OnNodeMouseClick", New TreeNodeMouseClickEventArgs(ノード, ボタン, 1, 0, 0))
     End Sub
 
+    ''' <summary>Ticks the first entry of a グループ選択ダイアログ or スレッド選択ダイアログ and presses OK.</summary>
+    Friend Sub 最初を選ぶ(選択 As Form)
+        CType(選択.Controls.Find("TV", True)(0), TreeView).Nodes(0).Nodes(0).Checked = True
+        CType(選択.Controls.Find("Button2", True)(0), Button).PerformClick()
+    End Sub
+
     ''' <summary>Clicks a button or menu item of a form as the user does.</summary>
     Friend Sub クリック(部品 As Object)
         部品.PerformClick()

@@ -73,12 +73,7 @@ Public Class リストテスト
             Dim 二番目 As New alraro.グループクラス(New List(Of alraro.ホムペクラス)) With {.タイトル = "二番目"}
             窓.俺の設定.グループ追加(二番目)
             窓.画面更新コントロール()
-            ダイアログ操作 = Sub(f)
-                               Dim 選択 = TryCast(f, alraro.グループ選択ダイアログ)
-                               If 選択 Is Nothing Then Return
-                               選択.TV.Nodes(0).Nodes(0).Checked = True
-                               選択.Button2.PerformClick()
-                           End Sub
+            ダイアログ操作 = Sub(f) If TypeOf f Is alraro.グループ選択ダイアログ Then 最初を選ぶ(f)
             ノードクリック(窓.TVスレッド, 二つ目(), MouseButtons.Right)
             クリック(窓.グループに追加ToolStripMenuItem)
             Assert.Equal({"二つ目"}, 二番目.俺のホムペリスト.Select(Function(h) h.タイトル))
@@ -119,12 +114,7 @@ Public Class リストテスト
         Try
             Dim 頁 = 手作りリスト(窓)
             窓.俺の設定.ウェブ履歴登録(頁(0))
-            ダイアログ操作 = Sub(f)
-                               Dim 選択 = TryCast(f, alraro.スレッド選択ダイアログ)
-                               If 選択 Is Nothing Then Return
-                               選択.TV.Nodes(0).Nodes(0).Checked = True
-                               選択.Button2.PerformClick()
-                           End Sub
+            ダイアログ操作 = Sub(f) If TypeOf f Is alraro.スレッド選択ダイアログ Then 最初を選ぶ(f)
             応答.Enqueue("ダウンロードから")
             クリック(窓.ToolStripButton11)
             応答.Enqueue("ウェブから")
@@ -163,10 +153,7 @@ Public Class リストテスト
             ダイアログ操作 = Sub(f)
                                Dim ダウン = TryCast(f, alraro.ダウンロードダイアログ)
                                If ダウン IsNot Nothing AndAlso ダウン.PBプログレス親.Value = ダウン.PBプログレス親.Maximum Then ダウン.Button1.PerformClick()
-                               Dim 選択 = TryCast(f, alraro.グループ選択ダイアログ)
-                               If 選択 Is Nothing Then Return
-                               選択.TV.Nodes(0).Nodes(0).Checked = True
-                               選択.Button2.PerformClick()
+                               If TypeOf f Is alraro.グループ選択ダイアログ Then 最初を選ぶ(f)
                            End Sub
             ノードクリック(窓.TVグループ, グループのノード(窓), MouseButtons.Right)
             クリック(窓.グループを全レス読込ToolStripMenuItem)
