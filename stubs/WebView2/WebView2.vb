@@ -12,13 +12,11 @@ Namespace Microsoft.Web.WebView2.Core
 
     Public Enum CoreWebView2WebErrorStatus
         Unknown = 0
-        ConnectionAborted = 9
         CannotConnect = 12
     End Enum
 
     Public Class CoreWebView2InitializationCompletedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property IsSuccess As Boolean = True
     End Class
 
     Public Class CoreWebView2NavigationCompletedEventArgs
