@@ -1,17 +1,14 @@
 #!/usr/bin/env bash
 # Starts alraro as its users run it, with the stand-ins of this folder: builds if needed, registers
-# the stand-in WebView2 runtime, starts the stand-in site on a free local port and writes a CTAG.SET
+# the stand-in WebView2 runtime, starts the stand-in site on port 24016 and writes a CTAG.SET
 # naming it into the program's settings folder, starts the stand-in mail server on port 2525, then
 # runs the program under Mono (under Xvfb when no DISPLAY is set). The stand-ins stop when the
 # program exits.
 set -eo pipefail
 source "$(dirname "$0")/env.sh"
-free_port() {
-  for p in $(shuf -i 20000-60000 -n 50); do
-    (exec 3<>"/dev/tcp/127.0.0.1/$p") 2>/dev/null || { echo "$p"; return; }
-  done
-}
-site_port=$(free_port)
+# The stand-in site keeps one port, as the real site keeps one address: the lists, logs and saved
+# pages the program keeps hold full addresses, so they still answer after a restart.
+site_port=24016
 mono "$root/stubs/site/bin/Debug/net48/site.exe" "$site_port" > /dev/null &
 site_pid=$!
 # The stand-in mail server: host localhost, port 2525, user and sender alraro@localhost, password
