@@ -38,6 +38,7 @@ Partial Public Class FMmain
         If IsNothing(一時ツリークリックホムペ) = True Then Exit Sub
         俺の設定.追加巡回(一時ツリークリックホムペ)
 
+        画面更新コントロール()
     End Sub
 
     Sub CMSから要素削除()
