@@ -256,6 +256,11 @@ Public Class 一括取得フォームクラス
                 決定成功済みホムペリスト.RemoveAt(i)
             End If
         Next
+        For i = 成功済みスレッドリスト.Count - 1 To 0 Step -1
+            If 成功済みスレッドリスト(i).俺のホムペ.識別記号 = 一時ツリークリックホムペ.識別記号 Then
+                成功済みスレッドリスト.RemoveAt(i)
+            End If
+        Next
 
         画面更新()
     End Sub

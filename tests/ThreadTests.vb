@@ -73,6 +73,33 @@ Public Class スレッドテスト
     End Sub
 
     <Fact>
+    Public Sub 前スレ次スレのリストから削除したスレはツリーにも作るグループにも残らない()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            スレッドを開く(窓, "6002", "大阪の天気スレ２")
+            Dim 残ったノード As String() = Nothing
+            ダイアログ操作 = Sub(f)
+                               Dim 取得 = TryCast(f, alraro.一括取得フォームクラス)
+                               If 取得 Is Nothing OrElse Not 取得.Bダウンボタン.Visible Then Return
+                               ノードクリック(取得.TV, 取得.TV.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "大阪の天気スレ３"), MouseButtons.Right)
+                               クリック(取得.リストから削除ToolStripMenuItem1)
+                               取得.CMS.Close()
+                               残ったノード = 取得.TV.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray()
+                               取得.TV.Nodes(0).Checked = True
+                               取得.Bダウンボタン.PerformClick()
+                           End Sub
+            応答.Enqueue("天気まとめ")
+            応答.Enqueue("No")
+            クリック(窓.ToolStripButton9)
+            Assert.Equal({"大阪の天気スレ", "大阪の天気スレ２"}, 残ったノード)
+            Dim グループ = 窓.俺の設定.リスト参照グループ().Single(Function(g) g.タイトル = "天気まとめ")
+            Assert.Equal({"大阪の天気スレ", "大阪の天気スレ２"}, グループ.俺のホムペリスト.Select(Function(h) h.タイトル).OrderBy(Function(t) t).ToArray())
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub レス検索は必ず含む語を全部含み除外語を含まないレスだけを新しいタブに出す()
         Dim 窓 = 起動(サイトを使う:=True)
         Try
