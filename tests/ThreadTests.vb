@@ -130,9 +130,15 @@ Public Class スレッドテスト
         Try
             スレッドテスト.スレッドを開く(窓, "6001", "大阪の天気スレ")
             クリック(窓.ToolStripButton8)
+            ' Result pages are named by the hundredth of a second, so each search waits for the next one.
+            Dim 刻みを待つ = Sub()
+                            Dim 前 = alraro.標準.今のミリ秒()
+                            待つ(Function() alraro.標準.今のミリ秒() <> 前)
+                        End Sub
             クリック(窓.BTN検索)
             窓.TBあんど.Text = "18度"
             クリック(窓.Button1)
+            刻みを待つ()
             Dim 印 As New List(Of Boolean)
             ダイアログ操作 = Sub(f)
                                Dim 選択 = TryCast(f, alraro.スレッド選択ダイアログ)
@@ -142,6 +148,7 @@ Public Class スレッドテスト
                            End Sub
             クリック(窓.Button3)
             Assert.Equal({True}, 印)
+            刻みを待つ()
             窓.TBあんど.Text = "19度"
             クリック(窓.B再検索)
             Dim 結果 = Directory.GetFiles(alraro.宣言.パス_フォルダ_マイドキュ内_HTML保存先(), "*検索結果.htm").Select(Function(f) File.ReadAllText(f, sjis)).ToList()
