@@ -63,6 +63,7 @@ Public Class Wブラウザコントロール
     ''' <param name="アドレス"></param>
     ''' <remarks></remarks>
     Friend Sub 指定アドレスを開く(ByVal アドレス As String)
+        ローカルHTM表示中 = False
         Tアドレス.Text = アドレス
         コマンドブラウザ行く()
     End Sub
@@ -76,8 +77,8 @@ Public Class Wブラウザコントロール
 
             Console.WriteLine("complete")
 
-            ' Once HTMを開く has run, this flag stays True, and this control never again builds a
-            ' page record or raises the update event.
+            ' While HTMを開く's saved page is shown, no page record is built and no update event is
+            ' raised; opening a new address lowers the flag.
             If ローカルHTM表示中 = False Then
                 Dim Tタイトル As String = Wブラ.CoreWebView2.DocumentTitle
                 Dim Tアドレス As String = Wブラ.CoreWebView2.Source
@@ -218,6 +219,7 @@ Public Class Wブラウザコントロール
             ' This is an exact string match, and unlike コマンドブラウザ行く it skips the frame-address
             ' switch.
             If 入力URL <> 表示中アドレス Then
+                ローカルHTM表示中 = False
                 コマンドブラウザのページ更新待たない(入力URL)
             Else
                 MsgBox("URLのページは既に表示されています")

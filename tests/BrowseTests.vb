@@ -108,6 +108,28 @@ Public Class ブラウズテスト
     End Sub
 
     <Fact>
+    Public Sub 保存した頁を出したタブでも打ったアドレスや登るで開いた頁がタブの頁になる()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            Dim 保存頁を出す = Sub()
+                                  クリック(窓.ToolStripButton8)
+                                  待つ(Function() 窓.取得現在ブラウザ().現在表示中のHTMファイルパス() = 現在(窓).ファイルパスHTM())
+                              End Sub
+            スレッドテスト.スレッドを開く(窓, "6001", "大阪の天気スレ")
+            保存頁を出す()
+            スレッドテスト.スレッドを開く(窓, "5001", "東京のラーメン屋を語ろう")
+            Assert.StartsWith("東京のラーメン屋を語ろう", 窓.T窓タブ.SelectedTab.Text)
+            保存頁を出す()
+            For Each 行先 In {"thr_tl/acode=3/ctgid=104/bid=202", "areamenu/acode=3/ctgid=104"}
+                クリック(窓.取得現在ブラウザ().Button6)
+                待つ(Function() 表示中(窓) = サイトアドレス() & 行先)
+            Next
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 星とお気に追加と巡回に追加はスレッドでなければ巡回に入れない()
         Dim 窓 = 起動(サイトを使う:=True)
         Try
