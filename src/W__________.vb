@@ -215,6 +215,11 @@ Public Class Wブラウザコントロール
             e.Handled = True
 
             Dim 入力URL As String = Tアドレス.Text
+            ' Before the control is ready, the initialization handler opens the typed address.
+            If 表示準備完了 = False Then
+                Call 指定アドレス初期表示(入力URL)
+                Exit Sub
+            End If
             Dim 表示中アドレス As String = Wブラ.CoreWebView2.Source
             ' This is an exact string match, and unlike コマンドブラウザ行く it skips the frame-address
             ' switch.
@@ -274,14 +279,20 @@ Public Class Wブラウザコントロール
         html = html.Remove(0, 1)
         html = html.Remove(html.Length - 1, 1)
         html = 共通.文字列取得タグ整理(html)
-        カレントホムペ.タイトル = 標準.文字列取得＿サンドイッチ(html, 共通.モジュタグ.タグ11オグタイトル前, 共通.モジュタグ.タグ12オグタイトル後, 0)
+        引ホムペ.タイトル = 標準.文字列取得＿サンドイッチ(html, 共通.モジュタグ.タグ11オグタイトル前, 共通.モジュタグ.タグ12オグタイトル後, 0)
     End Sub
 
     Private Async Sub コマンドブラウザのページ更新待たない(ByVal アドレス As String)
         Console.WriteLine("コマンドブラウザのページ更新(アドレス As String)")
         Console.WriteLine("アドレス" & アドレス)
         Dim 結果 As String = ""
-        Wブラ.CoreWebView2.Navigate(アドレス)
+        ' Navigate refuses an address that is not absolute, such as one without a scheme.
+        Try
+            Wブラ.CoreWebView2.Navigate(アドレス)
+        Catch ex As ArgumentException
+            MsgBox("アドレスが正しくありません")
+            Exit Sub
+        End Try
         Await Task.Run(Sub()
                            ' The wait runs on a pool thread because NavigationCompleted is raised
                            ' on the UI thread and could not signal while the UI thread was

@@ -89,6 +89,24 @@ Public Class ブラウズテスト
     End Sub
 
     <Fact>
+    Public Sub 準備前のタブで打ったアドレスは準備後に開きスキームのないアドレスはメッセージだけ()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            窓.デフォルト窓追加()
+            Dim ブラ = 窓.取得現在ブラウザ()
+            Assert.False(ブラ.表示準備完了)
+            アドレス入力(窓, サイトアドレス() & "areamenu/acode=3/")
+            待つ(Function() ブラ.表示準備完了 AndAlso 表示中(窓) = サイトアドレス() & "areamenu/acode=3/")
+            アドレス入力(窓, "localhost")
+            待つ(Function() 表示メッセージ.Count = 1)
+            Assert.Equal("アドレスが正しくありません", 表示メッセージ(0))
+            Assert.Equal(サイトアドレス() & "areamenu/acode=3/", 表示中(窓))
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 登るはスレッドから板と地域メニューを経てトップへ地域選択はトップを出す()
         Dim 窓 = 起動(サイトを使う:=True)
         Try

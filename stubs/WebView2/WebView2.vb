@@ -55,7 +55,11 @@ Namespace Microsoft.Web.WebView2.Core
             owner = control
         End Sub
 
+        ''' <summary>As the runtime does, refuses an address that is not absolute, such as one without a scheme.</summary>
         Public Sub Navigate(uri As String)
+            If Not (uri.StartsWith("/") OrElse File.Exists(uri) OrElse System.Uri.TryCreate(uri, UriKind.Absolute, Nothing)) Then
+                Throw New ArgumentException("Value does not fall within the expected range.")
+            End If
             owner.Load(uri, True)
         End Sub
     End Class
