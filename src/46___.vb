@@ -304,6 +304,8 @@ Module 標準
         If 文字列 = "" Then Return ""
         If 判定_指定文字列を含む2018(文字列, 検索文字) = False Then Return 文字列
         Dim pos As Integer = 文字列の出現位置取得(文字列, 検索文字, 検索開始位置)
+        ' The position search matches case and starts at 検索開始位置, so it can miss what the check above found.
+        If pos < 0 Then Return 文字列
         Dim rStr As String = 文字列.Insert(pos, 挿入文字)
         Return rStr
     End Function
@@ -317,6 +319,7 @@ Module 標準
         If 判定_指定文字列を含む2018(文字列, 検索文字) = False Then Return 文字列
         '挿入する文字数を数える
         Dim pos As Integer = 検索文字.Length
+        If 文字列の出現位置取得(文字列, 検索文字, 検索開始位置) < 0 Then Return 文字列
         Dim HTml格納 As Integer = 文字列の出現位置取得(文字列, 検索文字, 検索開始位置) + pos
         Dim rStr As String = 文字列.Insert(HTml格納, 挿入文字)
 
@@ -1509,9 +1512,9 @@ Module 標準
             'バイナリ形式で書き込む
             Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
             '自分自身をシリアル化してファイルに保存する
-            Dim fs As New System.IO.FileStream(保存先ファイルフルパス, System.IO.FileMode.Create)
-            bf.Serialize(fs, オブジェクト)
-            fs.Close()
+            Using fs As New System.IO.FileStream(保存先ファイルフルパス, System.IO.FileMode.Create)
+                bf.Serialize(fs, オブジェクト)
+            End Using
             Return True
         Catch ex As Exception
             MsgBox("不明のエラーです。要素を保存できません")
@@ -1561,12 +1564,12 @@ Module 標準
 
     End Function
     ''' <summary>
-    ''' Appends one empty line to T.txt in パス. Any exception while opening or writing means not
-    ''' writable.
+    ''' Writes one empty line to a new file of a random name in パス and deletes it again. Any
+    ''' exception while opening or writing means not writable.
     ''' </summary>
     Public Function 判定システム上書込不可ならtrue(パス As String) As Boolean
         Dim ret As Boolean = False
-        Dim r As String = System.IO.Path.Combine(パス, "T.txt")
+        Dim r As String = System.IO.Path.Combine(パス, System.IO.Path.GetRandomFileName())
         Try
             Dim sw As New System.IO.StreamWriter(r, True)
             sw.WriteLine("")
@@ -1577,7 +1580,7 @@ Module 標準
         Finally
             '指定したファイルを削除する
             '例外の発生に関わらず必ず実行される
-            System.IO.File.Delete(r)
+            If System.IO.File.Exists(r) Then System.IO.File.Delete(r)
         End Try
         Return ret
     End Function

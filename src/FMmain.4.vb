@@ -157,9 +157,9 @@ Partial Public Class FMmain
         Dim 読込 As New XmlSerializer(GetType(タグアドクラス))
         ' Same shift_jis encoding as the writer. StreamReader throws here if the file does not
         ' exist yet.
-        Dim sr As New System.IO.StreamReader(保存先, System.Text.Encoding.GetEncoding("shift_jis"))
-        タグ2 = CType(読込.Deserialize(sr), タグアドクラス)
-        sr.Close()
+        Using sr As New System.IO.StreamReader(保存先, System.Text.Encoding.GetEncoding("shift_jis"))
+            タグ2 = CType(読込.Deserialize(sr), タグアドクラス)
+        End Using
 
         ' Shows one field only, to confirm the load worked.
         MsgBox(タグ2.アド00爆サイアドレス)
@@ -175,9 +175,9 @@ Partial Public Class FMmain
             Dim 保存先 As String = Path.Combine(パス_ファイル_マイドキュ内_設定保存先(), ファイル名)
             If 判定_ファイルは存在します(保存先) Then
                 Dim 読込 As New XmlSerializer(GetType(タグアドクラス))
-                Dim sr As New System.IO.StreamReader(保存先, System.Text.Encoding.GetEncoding("shift_jis"))
-                共通.モジュタグ = CType(読込.Deserialize(sr), タグアドクラス)
-                sr.Close()
+                Using sr As New System.IO.StreamReader(保存先, System.Text.Encoding.GetEncoding("shift_jis"))
+                    共通.モジュタグ = CType(読込.Deserialize(sr), タグアドクラス)
+                End Using
                 Exit Sub
             End If
         Next

@@ -108,13 +108,35 @@ Module FSOクラス
     End Function
     Friend Function LoadFromBinaryFile(ByVal path As String) As Object
 
-        Dim fs As System.IO.FileStream = New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim bf As New BinaryFormatter()
-        Dim obj As Object = bf.Deserialize(fs)
-        fs.Close()
-        fs.Dispose()
-        Return obj
+        Using fs As System.IO.FileStream = New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            Dim bf As New BinaryFormatter()
+            ' Only the types the program saves are read back; any other type in the file throws.
+            bf.Binder = New 保存型バインダー()
+            Dim obj As Object = bf.Deserialize(fs)
+            Return obj
+        End Using
     End Function
+
+    ''' <summary>
+    ''' Allows this program's own types, Lists of allowed types, arrays of them, primitives,
+    ''' String and Date: what the settings and thread logs hold.
+    ''' </summary>
+    Private Class 保存型バインダー
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            Dim 型 As Type = Type.GetType(typeName & ", " & assemblyName)
+            If 型 Is Nothing OrElse Not 許可(型) Then Throw New System.Runtime.Serialization.SerializationException("読めない型です: " & typeName)
+            Return 型
+        End Function
+
+        Private Function 許可(型 As Type) As Boolean
+            If 型.IsArray Then Return 許可(型.GetElementType())
+            If 型.Assembly Is GetType(保存型バインダー).Assembly Then Return True
+            If 型.IsGenericType AndAlso 型.GetGenericTypeDefinition() Is GetType(List(Of )) Then Return 許可(型.GetGenericArguments()(0))
+            Return 型.IsPrimitive OrElse 型 Is GetType(String) OrElse 型 Is GetType(Date)
+        End Function
+    End Class
 
     '///////////////////////////////////////////////////////////////////////////////
     ' Name: SaveToBinaryFile
@@ -138,14 +160,13 @@ Module FSOクラス
             FSOフォルダ作成_例外処理後(フォルダパス)
         End If
 
-        Dim fs As FileStream = New FileStream(path, FileMode.Create, FileAccess.Write)
+        Using fs As FileStream = New FileStream(path, FileMode.Create, FileAccess.Write)
 
 
 
-        Dim bf As New BinaryFormatter()
-        bf.Serialize(fs, obj)
-        fs.Close()
-        fs.Dispose()
+            Dim bf As New BinaryFormatter()
+            bf.Serialize(fs, obj)
+        End Using
         Return True
     End Function
     Public Function フォルダ内のファイル全て削除(ByVal 指定フォルダフルパス As String) As Boolean
@@ -164,6 +185,7 @@ Module FSOクラス
                 Next
             Catch ex As Exception
                 MsgBox("ファイル削除時エラー")
+                Return False
             End Try
             Return True
         Catch ex As Exception
