@@ -797,15 +797,21 @@ Partial Public Class FMmain
     Friend Function グループコンプしました(引グループ As グループクラス) As Boolean
 
         Dim フラグ As Boolean = True
-        ' Every thread below 1000 is read, then the whole group is checked again. True comes back
-        ' only from a pass in which no thread needed reading.
+        Dim 増えた As Boolean = False
+        ' Every thread below 1000 is read and saved, then the whole group is checked again while a
+        ' pass still gains responses. True comes back only from a pass in which no thread needed
+        ' reading; a pass that gains nothing gives False.
         For Each スレ In 引グループ.参照スレッドリスト
             If スレ.取得済レス番号 < 1000 Then
                 フラグ = False
+                Dim 読込前 As Integer = スレ.取得済レス番号
                 コマンドスレッド読込(スレ)
+                スレ.バイナリ保存()
+                If スレ.取得済レス番号 > 読込前 Then 増えた = True
             End If
         Next
         If フラグ = False Then
+            If 増えた = False Then Return False
             Return グループコンプしました(引グループ)
         Else
             Return True

@@ -276,6 +276,14 @@ Public Class 一括取得フォームクラス
                 決定成功済みホムペリスト.RemoveAt(i)
             End If
         Next
+        ' The walk reads a thread only once, so this one is taken off the visited list, and off the
+        ' fetched list that the walk adds it to again.
+        For i = もう読まないホムペリスト.Count - 1 To 0 Step -1
+            If もう読まないホムペリスト(i).識別記号 = 一時ツリークリックホムペ.識別記号 Then もう読まないホムペリスト.RemoveAt(i)
+        Next
+        For i = 成功済みスレッドリスト.Count - 1 To 0 Step -1
+            If 成功済みスレッドリスト(i).俺のホムペ.識別記号 = 一時ツリークリックホムペ.識別記号 Then 成功済みスレッドリスト.RemoveAt(i)
+        Next
 
         画面更新()
 
@@ -312,7 +320,7 @@ Public Class 一括取得フォームクラス
     End Sub
 
     Public Sub コマンドチェックスレッドダウンロード()
-        For Each t As TreeNode In TV.TopNode.Nodes
+        For Each t As TreeNode In TV.Nodes(0).Nodes
             Try
                 If t.Checked Then
                     Dim h = t.Tag
@@ -408,9 +416,9 @@ Public Class 一括取得フォームクラス
             Beep()
             Exit Sub
         End If
-        ' Only direct children of TopNode are read. The empty Catch skips a node whose Tag cannot
-        ' be added as a ホムペクラス.
-        For Each t As TreeNode In TV.TopNode.Nodes
+        ' Only direct children of the root node are read. The empty Catch skips a node whose Tag
+        ' cannot be added as a ホムペクラス.
+        For Each t As TreeNode In TV.Nodes(0).Nodes
             Try
                 If t.Checked Then
                     Dim h = t.Tag

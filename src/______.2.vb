@@ -18,7 +18,13 @@ Public Class リストクラス
     <NonSerialized()> Public ノンシリかり As New List(Of PointF)
 
     Friend Sub ヌル回避()
+        ' A file saved before these lists were added reads them back as Nothing.
         If IsNothing(リストグループ) = True Then リストグループ = New List(Of グループクラス)
+        If IsNothing(リスト巡回) = True Then リスト巡回 = New List(Of ホムペクラス)
+        If IsNothing(リストお気に) = True Then リストお気に = New List(Of ホムペクラス)
+        If IsNothing(リスト掲示板) = True Then リスト掲示板 = New List(Of ホムペクラス)
+        If IsNothing(リスト地域) = True Then リスト地域 = New List(Of ホムペクラス)
+        If IsNothing(リストスレッド) = True Then リストスレッド = New List(Of ホムペクラス)
     End Sub
 
     Friend Sub 履歴登録(引ホムペ As ホムペクラス)
@@ -583,9 +589,10 @@ Public Class レスクラス
 
                 Dim アンカー本文 As String = 二分割アンカーリスト(0)
 
-                Dim アンカーレス番号 As Integer = CInt(標準.文字列取得＿サンドイッチ(二分割アンカーリスト(1), 共通.モジュタグ.タグ引用変換3, 共通.モジュタグ.タグ引用変換4, 0))
+                ' A range such as 1-2, or an empty anchor, is not a reply number and is not listed.
+                Dim アンカーレス番号 As String = 標準.文字列取得＿サンドイッチ(二分割アンカーリスト(1), 共通.モジュタグ.タグ引用変換3, 共通.モジュタグ.タグ引用変換4, 0)
 
-                アンカーリスト.Add(アンカーレス番号)
+                If 判定整数かどうか(アンカーレス番号) Then アンカーリスト.Add(CInt(アンカーレス番号))
 
                 'アンカーコードを作る時はコアコード＋アンカー本文＋アンカーコードが必要　
                 Dim 二分割リスト２つめ As List(Of String) = リスト取得＿文字列２分割(二分割アンカーリスト(1), 共通.モジュタグ.タグ引用変換4)

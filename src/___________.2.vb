@@ -122,6 +122,8 @@ Public Class ダウンロードダイアログ
 
         '開始準備
         中断する = False
+        ' もう一回 stays off while a run is under way, so a click in DoEvents cannot start another.
+        Button2.Enabled = False
         ' Example: 10 threads give Maximum 14; the value climbs from 1 to 11 in the loop and is
         ' set to 14 at the end.
         PBプログレス親.Maximum = 俺のスレッドリスト.Count + 4         'ぷろぐれすさんは、最大と１個違いになりますげす
@@ -142,6 +144,7 @@ Public Class ダウンロードダイアログ
 
             If 中断する = True Then
                 画面更新中断のとき()
+                Button2.Enabled = True
                 Exit Sub
             End If
 
@@ -152,10 +155,16 @@ Public Class ダウンロードダイアログ
             End If
 
             ' A stop during page reading still reaches this save, so pages read so far are kept;
-            ' the next pass then sees the flag and exits.
+            ' the next pass, or the check after the last thread, then sees the flag and exits.
             x.バイナリ保存()
 
         Next
+        ' A stop during the last thread ends the loop too.
+        If 中断する = True Then
+            画面更新中断のとき()
+            Button2.Enabled = True
+            Exit Sub
+        End If
 
         画面更新終了のあと()
         画面更新()
@@ -176,6 +185,7 @@ Public Class ダウンロードダイアログ
         Else
             Lステータス.Text = "未取得は手動でダウンロードしてください"
         End If
+        Button2.Enabled = True
 
     End Sub
 

@@ -150,13 +150,25 @@ Public Class リストテスト
         Dim 窓 = 起動(サイトを使う:=True)
         Try
             Dim 頁 = 手作りリスト(窓)
+            ' もう一回 is pressed while a thread is being read; the run under way goes on alone.
+            Dim 押した後 As String = Nothing
+            Dim 終わりに押せる As Boolean
             ダイアログ操作 = Sub(f)
                                Dim ダウン = TryCast(f, alraro.ダウンロードダイアログ)
-                               If ダウン IsNot Nothing AndAlso ダウン.PBプログレス親.Value = ダウン.PBプログレス親.Maximum Then ダウン.Button1.PerformClick()
+                               If ダウン IsNot Nothing AndAlso 押した後 Is Nothing AndAlso ダウン.Lステータス.Text.EndsWith("をダウンロード中") Then
+                                   ダウン.Button2.PerformClick()
+                                   押した後 = ダウン.Lステータス.Text
+                               End If
+                               If ダウン IsNot Nothing AndAlso ダウン.PBプログレス親.Value = ダウン.PBプログレス親.Maximum Then
+                                   終わりに押せる = ダウン.Button2.Enabled
+                                   ダウン.Button1.PerformClick()
+                               End If
                                If TypeOf f Is alraro.グループ選択ダイアログ Then 最初を選ぶ(f)
                            End Sub
             ノードクリック(窓.TVグループ, グループのノード(窓), MouseButtons.Right)
             クリック(窓.グループを全レス読込ToolStripMenuItem)
+            Assert.Equal("をダウンロード中", 押した後)
+            Assert.True(終わりに押せる)
             Assert.True(頁.All(Function(h) h.履歴あります()))
             Assert.Equal("(8)大阪の天気スレ", 窓.TVグループ.Nodes(0).Nodes(0).Nodes(0).Text)
 

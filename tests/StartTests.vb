@@ -65,4 +65,24 @@ Public Class 起動テスト
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 後から加わったリストのない古い設定ファイルでも起動し空のリストになる()
+        If Directory.Exists(アプリフォルダ) Then Directory.Delete(アプリフォルダ, True)
+        ' Fields added after a file was saved come back as Nothing, as these do.
+        Dim 古い As New alraro.爆設定クラス
+        古い.ウェブ履歴登録(New alraro.ホムペクラス("file:///tmp/a.htm", "古い頁"))
+        With 古い.マイリスト
+            .リスト巡回 = Nothing : .リストお気に = Nothing : .リスト掲示板 = Nothing : .リスト地域 = Nothing : .リストスレッド = Nothing : .リストグループ = Nothing
+        End With
+        alraro.FSOクラス.アプリ設定保存(古い)
+        Dim 窓 = 起動(データを消す:=False)
+        Try
+            Assert.Equal("古い頁", 窓.TVウェブ.Nodes(0).Nodes(0).Text)
+            Assert.Empty(窓.俺の設定.リスト参照お気に())
+            Assert.Empty(窓.俺の設定.リスト参照地域())
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
 End Class

@@ -100,6 +100,52 @@ Public Class スレッドテスト
     End Sub
 
     <Fact>
+    Public Sub 前スレ次スレの再取得は選んだスレを読み直し木を送ってもチェックしたスレでグループを作る()
+        Dim 窓 = 起動(サイトを使う:=True)
+        Try
+            スレッドを開く(窓, "6002", "大阪の天気スレ２")
+            Dim 状態 As String = Nothing
+            Dim 残ったノード As String() = Nothing
+            ダイアログ操作 = Sub(f)
+                               Dim 取得 = TryCast(f, alraro.一括取得フォームクラス)
+                               If 取得 Is Nothing OrElse Not 取得.Bダウンボタン.Visible OrElse 状態 IsNot Nothing Then Return
+                               ノードクリック(取得.TV, 取得.TV.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "大阪の天気スレ３"), MouseButtons.Right)
+                               クリック(取得.このアドレスから再取得ToolStripMenuItem)
+                               取得.CMS.Close()
+                               状態 = 取得.Lステータス.Text
+                               残ったノード = 取得.TV.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray()
+                               取得.TV.Nodes(0).Checked = True
+                               ' Scrolled so that the first node in view is a thread.
+                               取得.TV.Height = 40
+                               取得.TV.TopNode = 取得.TV.Nodes(0).Nodes(1)
+                               取得.Bダウンボタン.PerformClick()
+                               If 取得.Visible Then 取得.Close()
+                           End Sub
+            応答.Enqueue("天気まとめ")
+            応答.Enqueue("No")
+            クリック(窓.ToolStripButton9)
+            Assert.Equal("1スレッドを追加しました。", 状態)
+            Assert.Equal({"大阪の天気スレ", "大阪の天気スレ２", "大阪の天気スレ３"}, 残ったノード)
+            Dim グループ = 窓.俺の設定.リスト参照グループ().Single(Function(g) g.タイトル = "天気まとめ")
+            Assert.Equal(3, グループ.スレッド数())
+        Finally
+            窓.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 範囲や空のアンカーのあるレスも読めて引用の吹き出しになる()
+        Dim レス As New alraro.レスクラス
+        レス.セットレスコード("<div class=""article res_list_article"" id=""res3""><hr><dt>3 名無し</dt><div class=""resbody"">" &
+                          "<span data-tipso='一つ目' class=""resOverlay""><a href=""/r/"">&gt;&gt;1-2</a></span> 同意" &
+                          "<span data-tipso='' class=""resOverlay""><a href=""/r/"">&gt;&gt;</a></span> です<!-- レス用 --></div></div>")
+        Assert.False(レス.除外します)
+        Assert.Equal(3, レス.レス番号)
+        Assert.Contains("<div class=""tooltip2""><a href=""/r/"">&gt;&gt;1-2</a></span><div class=""description2"">一つ目</div></div> 同意", レス.コード)
+        Assert.Contains("&gt;&gt;</a></span><div class=""description2""></div></div> です", レス.コード)
+    End Sub
+
+    <Fact>
     Public Sub レス検索は必ず含む語を全部含み除外語を含まないレスだけを新しいタブに出す()
         Dim 窓 = 起動(サイトを使う:=True)
         Try
