@@ -359,11 +359,13 @@ Partial Public Class FMmain
     End Function
     Friend Function 表示中ブラのタイトル() As String
         Dim ブラ As Wブラウザコントロール = 取得現在ブラウザ()
+        If IsNothing(ブラ) = True Then Return ""
         Return ブラ.現在表示中のHTMタイトル
     End Function
 
     Friend Function 表示中ブラのファイルパス() As String
         Dim ブラ As Wブラウザコントロール = 取得現在ブラウザ()
+        If IsNothing(ブラ) = True Then Return ""
         Return ブラ.現在表示中のHTMファイルパス
     End Function
 
@@ -391,6 +393,7 @@ Partial Public Class FMmain
         If 標準.判定_ファイルは存在します(パス) = False Then
             Beep()
             System.Console.WriteLine("メール送ろうとしたがファイルが存在しないので終了")
+            PBプログレス.Visible = False
             Exit Sub
         End If
 

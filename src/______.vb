@@ -67,10 +67,12 @@ Public Class ウェブクラス
     Public Shared Function メールhtml送信実行(送信先 As String, ユーザー名 As String, 送信元 As String, パス As String, タイトル As String, 本文 As String,
                                  タイムアウト As Integer, ホスト As String, ポート As Integer, HTML文字列 As String) As String
         ' HTML文字列 is the body sent here, marked as HTML.
-        Dim E As MailMessage = New MailMessage(送信元, 送信先, タイトル, HTML文字列)
-        E.IsBodyHtml = True
+        Dim E As MailMessage
         Dim SMTPSV As SmtpClient
+        ' An empty or malformed address throws here, before anything is sent.
         Try
+            E = New MailMessage(送信元, 送信先, タイトル, HTML文字列)
+            E.IsBodyHtml = True
         Catch ex As Exception
             Return "送信前にエラー"
         End Try
@@ -91,9 +93,12 @@ Public Class ウェブクラス
         Catch ex As SmtpException
             result = ex.Message
             Console.WriteLine("res" & result)
+        Finally
+            ' Disposing the client ends its connection with QUIT.
+            SMTPSV.Dispose()
+            E.Dispose()
         End Try
 
-        E.Dispose()
         Return result
     End Function
     Public Shared Function メール送信実行添付なし(送信先 As String, ユーザー名 As String, 送信元 As String, パス As String, タイトル As String, 本文 As String,
@@ -107,9 +112,10 @@ Public Class ウェブクラス
         Console.WriteLine("タイムアウト" & タイムアウト)
         Console.WriteLine("ホスト" & ホスト)
         Console.WriteLine(" ポート" & ポート)
-        Dim E As MailMessage = New MailMessage(送信元, 送信先, タイトル, 本文)
+        Dim E As MailMessage
         Dim SMTPSV As SmtpClient
         Try
+            E = New MailMessage(送信元, 送信先, タイトル, 本文)
         Catch ex As Exception
             Return "送信前にエラー"
         End Try
@@ -127,19 +133,22 @@ Public Class ウェブクラス
             result = "成功"
         Catch ex As SmtpException
             result = ex.Message
+        Finally
+            SMTPSV.Dispose()
+            E.Dispose()
         End Try
 
-        E.Dispose()
         Return result
     End Function
     Public Shared Function メール送信実行(送信先 As String, ユーザー名 As String, 送信元 As String, パス As String, タイトル As String, 本文 As String,
                                  タイムアウト As Integer, ホスト As String, ポート As Integer, 添付フルパス As String) As String
-        Dim E As MailMessage = New MailMessage(送信元, 送信先, タイトル, 本文)
-        ' The attachment file is opened here, so a missing file throws before any send.
-        Dim f As New System.Net.Mail.Attachment(添付フルパス)
-        E.Attachments.Add(f)
+        Dim E As MailMessage
         Dim SMTPSV As SmtpClient
         Try
+            E = New MailMessage(送信元, 送信先, タイトル, 本文)
+            ' The attachment file is opened here, so a missing file throws before any send.
+            Dim f As New System.Net.Mail.Attachment(添付フルパス)
+            E.Attachments.Add(f)
         Catch ex As Exception
             Return "送信前にエラー"
         End Try
@@ -157,10 +166,12 @@ Public Class ウェブクラス
             result = "成功"
         Catch ex As SmtpException
             result = ex.Message
+        Finally
+            SMTPSV.Dispose()
+            ' Disposing the message also closes the attachment's file stream.
+            E.Dispose()
         End Try
 
-        ' Disposing the message also closes the attachment's file stream.
-        E.Dispose()
         Return result
     End Function
 

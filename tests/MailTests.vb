@@ -24,7 +24,7 @@ Public Class メールテスト
             ダイアログ操作 = Sub(f)
                                Dim 設定 = TryCast(f, alraro.設定ダイアログ)
                                If 設定 Is Nothing Then Return
-                               If 試行.Count = 2 Then
+                               If 試行.Count = 3 Then
                                    設定.Close()
                                    Return
                                End If
@@ -32,16 +32,18 @@ Public Class メールテスト
                                設定.TB1ホスト.Text = "localhost"
                                設定.TB2ポート.Text = ポート.ToString()
                                設定.TB4ユーザー名.Text = "alraro@localhost"
-                               設定.TB5送信元.Text = "alraro@localhost"
-                               設定.TB6パスワ.Text = If(試行.Count = 1, "wrong", "alraro")
+                               ' First without a sender, then with a wrong password, then right.
+                               設定.TB5送信元.Text = If(試行.Count = 1, "", "alraro@localhost")
+                               設定.TB6パスワ.Text = If(試行.Count = 2, "wrong", "alraro")
                                設定.TB7送信先.Text = "phone@localhost"
                                設定.Button9.PerformClick()
                            End Sub
             クリック(窓.Gメール設定ToolStripMenuItem)
-            Assert.Equal({False, False}, 試行)
+            Assert.Equal({False, False, False}, 試行)
             Assert.True(窓.俺の設定.判定送信テスト成功済み)
             Assert.Equal("メールの送信に失敗しました" & vbCrLf & "パスワード等確認してください", 表示メッセージ(0))
-            Assert.Equal("メールの送信に成功しました", 表示メッセージ(1))
+            Assert.Equal("メールの送信に失敗しました" & vbCrLf & "パスワード等確認してください", 表示メッセージ(1))
+            Assert.Equal("メールの送信に成功しました", 表示メッセージ(2))
             Assert.Equal(1, 届いたメール().Length)
             Assert.Contains("To: phone@localhost", 届いたメール()(0))
             Assert.Equal("alraro", 窓.俺の設定.GM6パスワード)
@@ -96,6 +98,16 @@ Public Class メールテスト
             Assert.Equal("2　通のメール送信を完了しました", 表示メッセージ.Last())
             Dim 二つ目保存 = File.ReadAllText(二つ目.ファイルパスHTM(), Text.Encoding.GetEncoding("shift_jis"))
             Assert.Equal({保存, 保存, 二つ目保存}, 届いたメール().Select(Function(m) 本文(m)))
+
+            ' With every tab closed there is no page to send.
+            Do While 窓.窓リスト.Count > 0
+                窓.T窓タブ.SelectedTab = 窓.TP0
+                窓.T窓タブ.SelectedIndex = 0
+                クリック(窓.取得現在ブラウザ().Button1)
+            Loop
+            クリック(窓.ToolStripMenuItem2)
+            Assert.Equal(3, 届いたメール().Length)
+            Assert.False(窓.PBプログレス.Visible)
         Finally
             窓.Close()
         End Try
