@@ -453,6 +453,8 @@ Partial Public Class FMmain
         End If
     End Sub
     Public Sub 画面更新コントロール()
+        ' The rebuild's own Expand calls below are not from a click.
+        グループ展開中 = False
 
         ' Expanded group IDs are collected before the trees are cleared, so the expansion can be
         ' put back after the rebuild.
@@ -643,7 +645,7 @@ Partial Public Class FMmain
     Dim 検索スレッドリスト前回分 As New List(Of スレッドクラス)
     ''' <summary>
     ''' A left click that opened a page sets the flag, so an expand from the same click is
-    ''' cancelled. The next MouseDown on TVグループ clears it.
+    ''' cancelled. The next MouseDown on TVグループ, or the next rebuild of the trees, clears it.
     ''' </summary>
     Private Sub TVグループ_BeforeExpand(sender As Object, e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TVグループ.BeforeExpand
         If グループ展開中 Then

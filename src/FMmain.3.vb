@@ -430,7 +430,7 @@ Partial Public Class FMmain
 
         ' The board name is appended to every query, and the whole text is URL-encoded.
         Dim 検索文字 As String = TB内ぐぐる.Text & " 爆サイ"
-        If 検索文字 = "" Then Exit Sub
+        If TB内ぐぐる.Text = "" Then Exit Sub
         Dim アドレス As String = 共通.モジュタグ.アド16ぐぐる & System.Web.HttpUtility.UrlEncode(検索文字)
         ブラウザ指定アドレスを新窓で表示(アドレス)
 

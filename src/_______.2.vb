@@ -32,7 +32,7 @@ Public Class タグアドクラス
                                         "    width: 800px;" + vbCrLf +
                                         "}" + vbCrLf +
                                         ".description2:before {" + vbCrLf +
-                                        "    content: "";" + vbCrLf +
+                                        "    content: """";" + vbCrLf +
                                         "    position: absolute;" + vbCrLf +
                                         "    top: -24px;" + vbCrLf +
                                         "    right: 60%;" + vbCrLf +
