@@ -11,22 +11,22 @@ Module 標準
     ''' </summary>
     Public Function 丸め_切り上げ(引数値 As Decimal, Optional 残る桁数_小数以下何位 As Integer = 1) As Decimal
         ' A negative digit count rounds to tens and above: with -1, 123 gives 130.
-        Dim kuramashi As Decimal = (10 ^ 残る桁数_小数以下何位)
+        Dim 倍率 As Decimal = (10 ^ 残る桁数_小数以下何位)
         If 引数値 > 0 Then
-            Return Math.Ceiling(引数値 * kuramashi) / kuramashi
+            Return Math.Ceiling(引数値 * 倍率) / 倍率
         Else
-            Return Math.Floor(引数値 * kuramashi) / kuramashi
+            Return Math.Floor(引数値 * 倍率) / 倍率
         End If
     End Function
     ''' <summary>
     ''' Rounds toward zero. Example with one place: 1.29 gives 1.2 and -1.29 gives -1.2.
     ''' </summary>
     Public Function 丸め_切り捨て(引数値 As Decimal, Optional 残る桁数_小数以下何位 As Integer = 1) As Decimal
-        Dim kuramashi As Decimal = (10 ^ 残る桁数_小数以下何位)
+        Dim 倍率 As Decimal = (10 ^ 残る桁数_小数以下何位)
         If 引数値 > 0 Then
-            Return Math.Floor(引数値 * kuramashi) / kuramashi
+            Return Math.Floor(引数値 * 倍率) / 倍率
         Else
-            Return Math.Ceiling(引数値 * kuramashi) / kuramashi
+            Return Math.Ceiling(引数値 * 倍率) / 倍率
         End If
     End Function
     ''' <summary>
@@ -35,7 +35,6 @@ Module 標準
     ''' writes CRLF "a" CRLF "b". An empty list still overwrites the file with nothing.
     ''' </summary>
     Public Sub 文字列リストファイル保存(ファイルパス As String, 文字列リスト As List(Of String))
-        Dim ファイル文字列 As String = ファイルパス
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
         Dim rStr As String = ""
         If 文字列リスト.Count > 0 Then
@@ -51,7 +50,7 @@ Module 標準
                 End If
             Next
         End If
-        System.IO.File.WriteAllText(ファイル文字列, rStr, enc)
+        System.IO.File.WriteAllText(ファイルパス, rStr, enc)
     End Sub
     Friend Function 文字列置換(元の文字列 As String, 前文字列 As String, 後文字列 As String) As String
         Return 元の文字列.Replace(前文字列, 後文字列)
@@ -81,11 +80,10 @@ Module 標準
     ''' A missing file gives an empty list. Empty lines are removed; lines of only spaces are kept.
     ''' </summary>
     Public Function 文字列リスト取得_ファイルから(ByVal ファイルパス As String) As List(Of String)
-        Dim ファイル文字列 As String = ファイルパス
         Dim nList = New List(Of String)
         If 判定_ファイルは存在します(ファイルパス) = True Then
             Dim enc = System.Text.Encoding.GetEncoding("shift_jis")
-            Dim rLines As String() = System.IO.File.ReadAllLines(ファイル文字列, enc)
+            Dim rLines As String() = System.IO.File.ReadAllLines(ファイルパス, enc)
             If rLines.Length > 0 Then
                 nList = rLines.ToList
             End If
@@ -101,10 +99,9 @@ Module 標準
         Return nList
     End Function
     Public Function 文字列取得_ファイルから(ByVal ファイルパス As String) As String
-        Dim ファイル文字列 As String = ファイルパス
         If 判定_ファイルは存在します(ファイルパス) = True Then
             Dim enc = System.Text.Encoding.GetEncoding("shift_jis")
-            Dim rStr As String = System.IO.File.ReadAllText(ファイル文字列, enc)
+            Dim rStr As String = System.IO.File.ReadAllText(ファイルパス, enc)
             Return rStr
         Else
             Return ""
@@ -187,10 +184,10 @@ Module 標準
 
     Public Function 丸め_偶数丸め(引数値 As Decimal, Optional 残る桁数_小数以下何位 As Integer = 1) As Decimal
 
-        Dim kuramashi As Decimal = (10 ^ 残る桁数_小数以下何位)
+        Dim 倍率 As Decimal = (10 ^ 残る桁数_小数以下何位)
         ' Math.Round on Decimal rounds halves to the even digit: 1.25 gives 1.2 and 1.35 gives
         ' 1.4.
-        Return Math.Round(引数値 * kuramashi) / kuramashi
+        Return Math.Round(引数値 * 倍率) / 倍率
     End Function
     Function 模範解答() As Integer
         Dim now_datetime As Date
@@ -317,11 +314,11 @@ Module 標準
         If 挿入文字 = "" Then Return 文字列
         If 文字列 = "" Then Return ""
         If 判定_指定文字列を含む2018(文字列, 検索文字) = False Then Return 文字列
-        '挿入する文字数を数える
-        Dim pos As Integer = 検索文字.Length
+        '検索文字の文字数を数える
+        Dim 検索文字数 As Integer = 検索文字.Length
         If 文字列の出現位置取得(文字列, 検索文字, 検索開始位置) < 0 Then Return 文字列
-        Dim HTml格納 As Integer = 文字列の出現位置取得(文字列, 検索文字, 検索開始位置) + pos
-        Dim rStr As String = 文字列.Insert(HTml格納, 挿入文字)
+        Dim 挿入位置 As Integer = 文字列の出現位置取得(文字列, 検索文字, 検索開始位置) + 検索文字数
+        Dim rStr As String = 文字列.Insert(挿入位置, 挿入文字)
 
         Return rStr
     End Function
@@ -380,17 +377,17 @@ Module 標準
     ''' "a[bc]d" gives "a[]d".
     ''' </summary>
     Friend Function 文字列取得＿サンドイッチより内を除外文字列(文字列 As String, 前 As String, 後 As String) As String
-        Dim burari As String = 文字列取得_指定した文字の以前の文字(文字列, 前)
-        Dim bure As String = 文字列取得_指定した文字の以降の文字(文字列, 後)
-        Return CStr(burari) & bure
+        Dim 前側 As String = 文字列取得_指定した文字の以前の文字(文字列, 前)
+        Dim 後側 As String = 文字列取得_指定した文字の以降の文字(文字列, 後)
+        Return 前側 & 後側
     End Function
     ''' <summary>
     ''' Also removes the markers themselves: "a[bc]d" gives "ad".
     ''' </summary>
     Friend Function 文字列取得＿サンドイッチ以内を除外文字列(文字列 As String, 前 As String, 後 As String) As String
-        Dim burari As String = 文字列取得_指定した文字のより前の文字(文字列, 前)
-        Dim bure As String = 文字列取得_指定した文字のより後の文字(文字列, 後)
-        Return CStr(burari) & bure
+        Dim 前側 As String = 文字列取得_指定した文字のより前の文字(文字列, 前)
+        Dim 後側 As String = 文字列取得_指定した文字のより後の文字(文字列, 後)
+        Return 前側 & 後側
     End Function
 
     ''' <summary>
@@ -612,8 +609,7 @@ Module 標準
             If 判定_フォルダは存在します(フォルダフルパス) = True Then
                 Return 0
             End If
-            Dim di As System.IO.DirectoryInfo =
-                    System.IO.Directory.CreateDirectory(フォルダフルパス)
+            System.IO.Directory.CreateDirectory(フォルダフルパス)
             Return 1
         Catch ex As Exception
             Return ex.ToString
@@ -874,7 +870,7 @@ Module 標準
                 If 文字列(pos) = vbLf Then
                     tmpStr = tmpStr & vbCrLf
                 Else
-                    tmpStr = tmpStr & CStr(文字列(pos))
+                    tmpStr = tmpStr & 文字列(pos)
                 End If
                 ' At the last character the open cell is flushed here, closing an unfinished
                 ' quote, because no tab or line feed follows to do it.
@@ -901,8 +897,6 @@ Module 標準
     Public Function 文字列フォルダパス取得_ファイルパスから_円有り(引fileフルパス As String) As String
         If 引fileフルパス = "" Then Return ""
         Dim curFolder As String = IO.Path.GetDirectoryName(引fileフルパス)
-        Dim curFolderInfo As System.IO.DirectoryInfo
-        curFolderInfo = New System.IO.DirectoryInfo(curFolder)
         If curFolder.EndsWith("\") = False Then
             curFolder = curFolder & "\"
         End If
@@ -1553,7 +1547,7 @@ Module 標準
     Public Function 判定システム上アクセス不可ならtrue(パス As String) As Boolean
 
         Try
-            Dim arr As String() = System.IO.Directory.GetDirectories(パス)
+            System.IO.Directory.GetDirectories(パス)
             '読み込みできた
             Return False
 
