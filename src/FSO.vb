@@ -72,15 +72,12 @@ Module FSOクラス
 
     Public Function バイナリ読込パスから(ByRef 引親父 As スレッドクラス, ByVal 引パス As String) As Boolean
 
-        Dim 読込元ファイルパス As String
-        読込元ファイルパス = 引パス
-
-        If 判定_ファイルは存在します(読込元ファイルパス) = False Then
+        If 判定_ファイルは存在します(引パス) = False Then
             バイナリ読込パスから = False
             Exit Function
         Else
             Try
-                引親父 = CType(LoadFromBinaryFile(読込元ファイルパス), スレッドクラス)
+                引親父 = CType(LoadFromBinaryFile(引パス), スレッドクラス)
                 バイナリ読込パスから = True
             Catch ex As Exception
                 バイナリ読込パスから = False
@@ -112,8 +109,7 @@ Module FSOクラス
             Dim bf As New BinaryFormatter()
             ' Only the types the program saves are read back; any other type in the file throws.
             bf.Binder = New 保存型バインダー()
-            Dim obj As Object = bf.Deserialize(fs)
-            Return obj
+            Return bf.Deserialize(fs)
         End Using
     End Function
 
@@ -146,11 +142,6 @@ Module FSOクラス
     ' Rtrn: Boolean Success
     '///////////////////////////////////////////////////////////////////////////////
     Friend Function SaveToBinaryFile(ByVal obj As Object, ByVal path As String) As Boolean
-        Try
-        Catch ex As Exception
-
-            Return False
-        End Try
         'フォルダが無ければつくる
         Dim フォルダパス As String
         フォルダパス = 文字列フォルダパス取得_ファイルパスから_円有り(path)
@@ -177,11 +168,11 @@ Module FSOクラス
             'ファイルパスを配列として取得
             対象一覧 = IO.Directory.GetFiles(指定フォルダフルパス)
 
-            Dim 無いよう As String
+            Dim ファイルパス As String
             'ファイルをすべて消去する
             Try
-                For Each 無いよう In 対象一覧
-                    File.Delete(無いよう)
+                For Each ファイルパス In 対象一覧
+                    File.Delete(ファイルパス)
                 Next
             Catch ex As Exception
                 MsgBox("ファイル削除時エラー")

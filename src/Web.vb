@@ -5,7 +5,6 @@ Imports System.Net.Mail
 Imports System.Web
 
 Public Class ウェブクラス
-    Shared enc8 As Encoding = Encoding.UTF8
 
     ''' <summary>
     ''' Returns an empty string when the page answers 400 or above or a WebException occurs. The
@@ -20,8 +19,7 @@ Public Class ウェブクラス
             Using w As New WebClient()
                 a = w.DownloadData(アドレス)
             End Using
-            Dim s = System.Text.Encoding.UTF8.GetString(a)
-            Return s
+            Return System.Text.Encoding.UTF8.GetString(a)
         Catch ex As WebException
             Return ""
         End Try
@@ -184,8 +182,7 @@ Public Class ウェブクラス
         Dim 本文 As String = "送信テストに成功しました" & vbCrLf & "メール機能が使えるようになりました" & "　"
         Dim タイムアウト = 設定.GM3タイムアウト
         Dim ホスト As String = 設定.GM1ホスト
-        ' Converted to Integer at the call, so a non-numeric setting throws InvalidCastException.
-        Dim ポート As String = 設定.GM2ポート
+        Dim ポート As Integer = 設定.GM2ポート
         Return ウェブクラス.メール送信実行添付なし(送信先, ユーザー名, 送信元, パス, タイトル, 本文, タイムアウト, ホスト, ポート)
     End Function
 
@@ -198,7 +195,7 @@ Public Class ウェブクラス
         Dim 本文 As String = "爆サイブラウザから送信しています"
         Dim タイムアウト = 設定.GM3タイムアウト
         Dim ホスト As String = 設定.GM1ホスト
-        Dim ポート As String = 設定.GM2ポート
+        Dim ポート As Integer = 設定.GM2ポート
         Dim 添付フルパス = htmパス
         Return ウェブクラス.メール送信実行(送信先, ユーザー名, 送信元, パス, タイトル, 本文, タイムアウト, ホスト, ポート, 添付フルパス)
     End Function
@@ -211,7 +208,7 @@ Public Class ウェブクラス
         Dim 本文 As String = "爆サイブラウザから送信しています"
         Dim タイムアウト = 設定.GM3タイムアウト
         Dim ホスト As String = 設定.GM1ホスト
-        Dim ポート As String = 設定.GM2ポート
+        Dim ポート As Integer = 設定.GM2ポート
         Dim 添付フルパス = htmパス
         Console.WriteLine("送信先" & 送信先)
         Console.WriteLine("ユーザー名" & ユーザー名)
@@ -222,12 +219,12 @@ Public Class ウェブクラス
         Console.WriteLine("タイムアウト" & タイムアウト)
         Console.WriteLine("ホスト" & ホスト)
         Console.WriteLine(" ポート" & ポート)
-        Dim willReadFrom As String = ""
+        Dim HTML文字列 As String = ""
         ' The saved page must be Shift_JIS text. It is decoded that way and sent as the HTML body.
-        Using listStream As New StreamReader(添付フルパス, System.Text.Encoding.GetEncoding("Shift_JIS"))
-            willReadFrom = listStream.ReadToEnd
+        Using sr As New StreamReader(添付フルパス, System.Text.Encoding.GetEncoding("Shift_JIS"))
+            HTML文字列 = sr.ReadToEnd
         End Using
-        Return ウェブクラス.メールhtml送信実行(送信先, ユーザー名, 送信元, パス, タイトル, 本文, タイムアウト, ホスト, ポート, willReadFrom)
+        Return ウェブクラス.メールhtml送信実行(送信先, ユーザー名, 送信元, パス, タイトル, 本文, タイムアウト, ホスト, ポート, HTML文字列)
     End Function
 
 
