@@ -212,10 +212,10 @@ Public Class ホムペクラス
 
     End Sub
     Friend Sub ノン尻レス数取得()
-        Dim Before As スレッドクラス = 取得スレッドをセット()
+        Dim スレッド As スレッドクラス = 取得スレッドをセット()
         ' Only a positive count replaces the value, so a thread with no log keeps -1. Loading
         ' can delete an unreadable log.
-        If Before.取得済レス番号 > 0 Then ノン尻レス数 = Before.取得済レス番号
+        If スレッド.取得済レス番号 > 0 Then ノン尻レス数 = スレッド.取得済レス番号
     End Sub
 
     Friend Function スレッドです() As Boolean

@@ -24,7 +24,7 @@ Public Class スレッドクラス
     Friend 俺のホムペ As ホムペクラス = Nothing
     Public Sub New(引ホムペ As ホムペクラス)
         俺のホムペ = 引ホムペ
-        '91/01は　取得元はホムペで一元化　するしかないか・・・
+        '取得元はホムペで一元化　するしかないか・・・
     End Sub
     Friend Function スレID() As String
         Return 俺のホムペ.ファイル名バイナリ
@@ -44,7 +44,6 @@ Public Class スレッドクラス
         Return 俺のホムペ.URL板アドレス()
     End Function
     Friend Function 地域名パス() As String
-        '99/01関係なし？
         If IsNothing(俺のホムペ) Then Return ""
         Return 俺のホムペ.URL地域メニューアドレス()
     End Function
@@ -68,7 +67,7 @@ Public Class スレッドクラス
         Return 結果
     End Function
     Public Function ページ読込(引ページ As Integer) As Integer
-        '99/01ステータス1は「OK」　2は「取得失敗」
+        'ステータス1は「OK」　2は「取得失敗」
         Dim URL As String = 俺のホムペ.URL最初から表示(引ページ)
         Dim 文字列 As String = ウェブクラス.HTML取得(URL)
         文字列 = 共通.文字列取得タグ整理(文字列)
@@ -81,10 +80,6 @@ Public Class スレッドクラス
 
         '最初の取得
         If ヘッダー取得済み = False Then
-            Try
-            Catch ex As Exception
-            End Try
-
             'スレ設定が完了して残ったのはファイルパスＨＴＭだけの問題
             スレッドタイトル = 標準.文字列取得＿サンドイッチ(文字列, 共通.モジュタグ.タグ11オグタイトル前, 共通.モジュタグ.タグ12オグタイトル後)
             俺のホムペ.タイトル = スレッドタイトル
@@ -163,7 +158,7 @@ Public Class スレッドクラス
         ' If the folder cannot be created, the user is told and nothing is written.
         If 標準.判定_フォルダは存在します(HTML保存パス) = False Then
             Try
-                Dim di As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(HTML保存パス)
+                System.IO.Directory.CreateDirectory(HTML保存パス)
             Catch ex As Exception
                 MsgBox("ファイル操作時にエラーになりました、処理を中断します")
                 Exit Sub
@@ -198,8 +193,7 @@ Public Class スレッドクラス
     End Sub
     Friend Sub レスコードを解析してリストに追加(レスエリア As String)
 
-        Dim レスコード配列 As New List(Of String)
-        レスコード配列 = 標準.リスト取得＿文字列分割(レスエリア, 共通.モジュタグ.タグ22レス分解)
+        Dim レスコード配列 As List(Of String) = 標準.リスト取得＿文字列分割(レスエリア, 共通.モジュタグ.タグ22レス分解)
         For i As Integer = 0 To レスコード配列.Count - 1
             Dim 仮 As New レスクラス
             仮.セットレスコード(共通.モジュタグ.タグ22レス分解 & レスコード配列(i))
@@ -318,9 +312,8 @@ Public Class スレッドクラス
         Return リストレス.Count
     End Function
     Friend Sub バイナリ保存()
-        Dim 自己 As スレッドクラス = Me
         ' Saves the whole object; 開始時の取得済レス番号 is not kept.
-        FSOクラス.バイナリ保存(自己)
+        FSOクラス.バイナリ保存(Me)
     End Sub
 
 End Class
