@@ -80,10 +80,10 @@ Public Class Wブラウザコントロール
             ' While HTMを開く's saved page is shown, no page record is built and no update event is
             ' raised; opening a new address lowers the flag.
             If ローカルHTM表示中 = False Then
-                Dim Tタイトル As String = Wブラ.CoreWebView2.DocumentTitle
-                Dim Tアドレス As String = Wブラ.CoreWebView2.Source
-                カレントホムペ = New ホムペクラス(Tアドレス, Tタイトル)
-                Me.Tアドレス.Text = Tアドレス
+                Dim 表示タイトル As String = Wブラ.CoreWebView2.DocumentTitle
+                Dim 表示アドレス As String = Wブラ.CoreWebView2.Source
+                カレントホムペ = New ホムペクラス(表示アドレス, 表示タイトル)
+                Tアドレス.Text = 表示アドレス
                 ' This is not awaited, so the event below reaches handlers before the og title is
                 ' stored.
                 Call タイトル更新待たない(カレントホムペ)
@@ -139,15 +139,15 @@ Public Class Wブラウザコントロール
             Return
         End If
         Console.WriteLine(" コマンドブラウザ行く")
-        Dim iQ As String = Tアドレス.Text
-        Dim iK As String = 取得切替フレームアドレス(iQ)
-        Console.WriteLine("切替アドレス" & iK)
+        Dim 入力アドレス As String = Tアドレス.Text
+        Dim 切替アドレス As String = 取得切替フレームアドレス(入力アドレス)
+        Console.WriteLine("切替アドレス" & 切替アドレス)
         ' A non-empty switch address replaces the typed one in the bar.
-        If iK <> "" Then
-            Tアドレス.Text = iK
-            コマンドブラウザのページ更新待たない(iK)
+        If 切替アドレス <> "" Then
+            Tアドレス.Text = 切替アドレス
+            コマンドブラウザのページ更新待たない(切替アドレス)
         Else
-            コマンドブラウザのページ更新待たない(iQ)
+            コマンドブラウザのページ更新待たない(入力アドレス)
         End If
 
 
@@ -247,11 +247,11 @@ Public Class Wブラウザコントロール
     Friend Function 現在表示中のHTMファイルパス() As String
         Dim fileUrl As String = Wブラ.CoreWebView2.Source
         ' ファイルURIをパスに変換
-        Dim localPath As New Uri(fileUrl)
+        Dim fileUri As New Uri(fileUrl)
 
         ' ローカルパスを取得
-        If localPath.IsFile Then
-            Dim ファイルパス As String = localPath.LocalPath & Uri.UnescapeDataString(localPath.Fragment)
+        If fileUri.IsFile Then
+            Dim ファイルパス As String = fileUri.LocalPath & Uri.UnescapeDataString(fileUri.Fragment)
             Return ファイルパス
         Else
             Console.WriteLine("ファイルURIではありません。")
