@@ -78,8 +78,7 @@ Public Class 一括取得フォームクラス
         Bダウンボタン.Visible = True
 
         '一括で一番上のノードより下をチェックする
-        Dim chlist As New List(Of TreeNode)
-        chlist = GetAllNodes(TV.Nodes)
+        Dim chlist As List(Of TreeNode) = GetAllNodes(TV.Nodes)
         For Each rootnodeChild In chlist
             'ルートノードじゃない子供全部
             rootnodeChild.Checked = True
@@ -130,36 +129,36 @@ Public Class 一括取得フォームクラス
         Dim row As Integer = 1
 
 
-        Dim rowdata As スレッドクラス
-        Dim jonP As String  '前スレ
-        Dim jonN As String  '次スレ
+        Dim スレッド As スレッドクラス
+        Dim 前スレアドレス As String
+        Dim 次スレアドレス As String
 
 
         プログレスカウントアップ()
 
 
-        rowdata = 引ホムペ.取得既存スレッド()
+        スレッド = 引ホムペ.取得既存スレッド()
 
         もう読まないホムペリスト.Add(引ホムペ)
 
 
         ' Page 1 is read only when the stored thread has no responses yet.
-        If rowdata.取得済レス番号 > 0 Then
+        If スレッド.取得済レス番号 > 0 Then
         Else
-            rowdata.ページ読込(1)
+            スレッド.ページ読込(1)
         End If
 
-        If rowdata.取得済レス番号 > 0 Then
+        If スレッド.取得済レス番号 > 0 Then
             決定成功済みホムペリスト.Add(引ホムペ)
-            成功済みスレッドリスト.Add(rowdata)  'コレが実体
+            成功済みスレッドリスト.Add(スレッド)  'コレが実体
         Else
             もう読まないホムペリスト.Add(引ホムペ)
             Return 0
         End If
 
-        jonP = rowdata.アドレス前スレ
-        jonN = rowdata.アドレス次スレ
-        Lステータス.Text = rowdata.スレッドタイトル
+        前スレアドレス = スレッド.アドレス前スレ
+        次スレアドレス = スレッド.アドレス次スレ
+        Lステータス.Text = スレッド.スレッドタイトル
         Me.Refresh()
 
 
@@ -167,21 +166,21 @@ Public Class 一括取得フォームクラス
         画面更新()
 
         ' The previous branch is walked completely before the next branch.
-        If jonP <> "" Then
+        If 前スレアドレス <> "" Then
 
             プログレスカウントアップ()
 
-            Dim jonPho As New ホムペクラス(jonP, "")
-            If jonPho.スレッドです Then row += コマンド前次全部取得実行(jonPho)
+            Dim 前スレホムペ As New ホムペクラス(前スレアドレス, "")
+            If 前スレホムペ.スレッドです Then row += コマンド前次全部取得実行(前スレホムペ)
         End If
 
-        If jonN <> "" Then
+        If 次スレアドレス <> "" Then
 
             プログレスカウントアップ()
 
 
-            Dim jonNho As New ホムペクラス(jonN, "")
-            If jonNho.スレッドです Then row += コマンド前次全部取得実行(jonNho)
+            Dim 次スレホムペ As New ホムペクラス(次スレアドレス, "")
+            If 次スレホムペ.スレッドです Then row += コマンド前次全部取得実行(次スレホムペ)
         End If
 
         Application.DoEvents()
@@ -198,7 +197,7 @@ Public Class 一括取得フォームクラス
     End Sub
 
 
-    Private Sub TV巡回_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TV.NodeMouseClick
+    Private Sub TV_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TV.NodeMouseClick
 
         TV.SelectedNode = e.Node
         TV.Focus()
@@ -209,9 +208,7 @@ Public Class 一括取得フォームクラス
             Case MouseButtons.Right
                 ' The root node has no Tag, so a right-click on it leaves 一時ツリークリックホムペ as Nothing
                 ' and the menu commands exit early.
-                Dim nodeho As ホムペクラス = e.Node.Tag
-                Dim f As ホムペクラス = nodeho
-                一時ツリークリックホムペ = f
+                一時ツリークリックホムペ = e.Node.Tag
                 呼出コマンドCMSツリー()
         End Select
     End Sub
@@ -222,11 +219,11 @@ Public Class 一括取得フォームクラス
     ''' </summary>
     Private Sub TV_AfterCheck(sender As Object, e As TreeViewEventArgs) Handles TV.AfterCheck
 
-        For Each LikeTreeNode As TreeNode In e.Node.Nodes
+        For Each 子ノード As TreeNode In e.Node.Nodes
 
             '子ノードのチェック状態を親ノードのチェック状態と同じにする
-            LikeTreeNode.Checked = e.Node.Checked
-            If LikeTreeNode.ForeColor = ダウンロード済み文字色 Then LikeTreeNode.Checked = True
+            子ノード.Checked = e.Node.Checked
+            If 子ノード.ForeColor = ダウンロード済み文字色 Then 子ノード.Checked = True
         Next
     End Sub
 
@@ -429,7 +426,6 @@ Public Class 一括取得フォームクラス
             End Try
         Next
 
-        Dim yousu = 決定スレッドリスト.Count
         If 決定スレッドリスト.Count > 0 Then
 
             ダウンロードする = True
