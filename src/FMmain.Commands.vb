@@ -381,7 +381,7 @@ Partial Public Class FMmain
             コマンドメールの初期設定する()
             Exit Sub
         End If
-        Dim スレッ As スレッドクラス = 現在スレッド()
+        Dim スレッド As スレッドクラス = 現在スレッド()
         PBプログレス.Maximum = 5
         PBプログレス.Value = 2
         PBプログレス.Visible = True
@@ -442,9 +442,7 @@ Partial Public Class FMmain
         If IsNothing(ホムペ) = True Then Exit Sub
         If Not (ホムペ.タイトル = "") Then
 
-            Dim タイト As String
-            タイト = ホムペ.タイトル
-            Process.Start(共通.モジュタグ.アド16ぐぐる & System.Web.HttpUtility.UrlEncode(タイト))
+            Process.Start(共通.モジュタグ.アド16ぐぐる & System.Web.HttpUtility.UrlEncode(ホムペ.タイトル))
         End If
 
     End Sub
@@ -617,18 +615,18 @@ Partial Public Class FMmain
 
         記事 = 記事 & 共通.モジュタグ.タグ04HTMLフッター
 
-        Dim フォルパス As String = 宣言.パス_フォルダ_マイドキュ内_HTML保存先()
+        Dim フォルダパス As String = 宣言.パス_フォルダ_マイドキュ内_HTML保存先()
         ' The millisecond prefix gives each search its own file instead of overwriting the last
         ' result.
         Dim ファイル名 As String = 標準.今のミリ秒() & "検索結果.htm"
-        Dim ファイ = System.IO.Path.Combine(フォルパス, ファイル名)
+        Dim ファイルパス = System.IO.Path.Combine(フォルダパス, ファイル名)
 
 
         ' The save folder is created on demand. If that fails, the search stops before any file is
         ' written.
-        If Not 標準.判定_フォルダは存在します(フォルパス) Then
+        If Not 標準.判定_フォルダは存在します(フォルダパス) Then
             Try
-                Dim へんすう As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(フォルパス)
+                System.IO.Directory.CreateDirectory(フォルダパス)
             Catch ex As Exception
                 MsgBox("ファイル操作時にエラーになりました、処理を中断します")
                 Exit Sub
@@ -638,11 +636,11 @@ Partial Public Class FMmain
         Dim sw As System.IO.StreamWriter
         ' The page is written in Shift_JIS. Append is False, so a file of the same name is
         ' replaced.
-        sw = New System.IO.StreamWriter(ファイ, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        sw = New System.IO.StreamWriter(ファイルパス, False, System.Text.Encoding.GetEncoding("shift_jis"))
 
         sw.Write(記事)
         sw.Close()
-        ブラウザ指定アドレスを新窓で表示(ファイ)
+        ブラウザ指定アドレスを新窓で表示(ファイルパス)
 
     End Sub
 
@@ -650,7 +648,6 @@ Partial Public Class FMmain
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         呼出コマンド設定()
-        Exit Sub
     End Sub
 
 
@@ -737,7 +734,6 @@ Partial Public Class FMmain
     Sub コマンド検索実行グループから()
 
 
-        Dim グループリスト As New List(Of グループクラス)
         Dim スレッドリスト As New List(Of スレッドクラス)
         Dim ダイアログ = New グループ選択ダイアログ(俺の設定)
         ダイアログ.セット履歴(検索グループリスト前回分)
@@ -789,8 +785,8 @@ Partial Public Class FMmain
         End If
 
         ' After the dialog closes, response counts are refreshed so the tree shows the new totals.
-        Dim ダイアロ = New ダウンロードダイアログ(一時ツリークリックグループ)
-        ダイアロ.ShowDialog()
+        Dim ダイアログ = New ダウンロードダイアログ(一時ツリークリックグループ)
+        ダイアログ.ShowDialog()
         リストコマンドレス数表示()
         画面更新コントロール()
 

@@ -36,7 +36,6 @@ Partial Public Class FMmain
 
         ' Does nothing when no tree page was clicked.
         If IsNothing(一時ツリークリックホムペ) = True Then Exit Sub
-        Dim アドレス As String = 一時ツリークリックホムペ.一般アドレス()
         一時ツリークリックホムペ.ログ削除()
         画面更新コントロール()
 

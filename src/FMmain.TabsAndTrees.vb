@@ -4,8 +4,6 @@ Imports Microsoft.Win32
 Partial Public Class FMmain
     Inherits System.Windows.Forms.Form
 
-    Shared enc8 As System.Text.Encoding = System.Text.Encoding.UTF8
-
     Private Sub CheckWebView2Runtime()
         Using rk As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\Microsoft\EdgeUpdate\Clients\{F3017226-FE2A-4295-8BDF-00C3A9A7E4C5}")
             If rk Is Nothing OrElse rk.GetValue("pv") Is Nothing Then
@@ -31,7 +29,7 @@ Partial Public Class FMmain
         Dim フォルダset As String = 宣言.パス_フォルダ_マイドキュ内_実行ファイル保存先()
         If 標準.判定_フォルダは存在します(フォルダset) Then
         Else
-            Dim MD = IO.Directory.CreateDirectory(フォルダset)
+            IO.Directory.CreateDirectory(フォルダset)
         End If
 
         InitializeComponent()
@@ -133,15 +131,15 @@ Partial Public Class FMmain
 #End Region
 
     Public Sub タブ閉じる(ByVal 引インデックス As Integer)
-        Dim タグブ As TabPage = Me.T窓タブ.TabPages.Item(引インデックス)
-        Dim アイディー As String = タグブ.ToolTipText
+        Dim タブ As TabPage = Me.T窓タブ.TabPages.Item(引インデックス)
+        Dim アイディー As String = タブ.ToolTipText
         ' Runs backwards so RemoveAt does not shift entries that are still to be checked.
         For I As Integer = 窓リスト.Count - 1 To 0 Step -1
             Dim W1 As Wブラウザコントロール = 窓リスト.Item(I)
             If W1.識別ID = アイディー Then 窓リスト.RemoveAt(I)
         Next
-        Me.T窓タブ.TabPages.Remove(タグブ)
-        タグブ.Dispose()
+        Me.T窓タブ.TabPages.Remove(タブ)
+        タブ.Dispose()
     End Sub
 
     Dim 閉じた直後 As Boolean = False
@@ -207,7 +205,7 @@ Partial Public Class FMmain
         Return -1
     End Function
     '-------------------------------------------------------------------------------------------------------
-#Region "dbxフォルダ設定"
+#Region "爆設定"
     Public Function ファイルコマンド_読込_爆設定開く() As Boolean
         Dim 開けました As Boolean = FSOクラス.アプリ設定読込(俺の設定)
         Return 開けました
@@ -328,21 +326,21 @@ Partial Public Class FMmain
         End If
 
         If フォーム.決定成功済みホムペリスト.Count > 0 Then
-            Dim DLSG As New グループクラス(フォーム.決定成功済みホムペリスト)
-            俺の設定.グループ履歴追加(DLSG)
+            Dim 成功済みグループ As New グループクラス(フォーム.決定成功済みホムペリスト)
+            俺の設定.グループ履歴追加(成功済みグループ)
         End If
 
         If フォーム.ダウンロードする = True Then
             If フォーム.決定スレッドリスト.Count > 0 Then
-                Dim 最新レスリスト As New グループクラス(フォーム.決定スレッドリスト)
+                Dim 新グループ As New グループクラス(フォーム.決定スレッドリスト)
                 ' The default name is the current date and time. Cancel in InputBox gives an empty
                 ' string, and that becomes the title.
                 Dim 新しいタイトル As String = InputBox("新しいグループの名前を入力してください", "グループの名前", 標準.今の日時, 200, 100)
-                最新レスリスト.タイトル = 新しいタイトル
-                俺の設定.グループ追加(最新レスリスト)
+                新グループ.タイトル = 新しいタイトル
+                俺の設定.グループ追加(新グループ)
                 画面更新コントロール()
                 If MsgBox("登録したスレッドを全部ダウンロードしますか？" & vbCrLf & "大変時間がかかる場合が多いです", MsgBoxStyle.YesNo, "確認") = MsgBoxResult.Yes Then
-                    Dim フォーム2 As New ダウンロードダイアログ(最新レスリスト)
+                    Dim フォーム2 As New ダウンロードダイアログ(新グループ)
                     フォーム2.ShowDialog()
                 End If
             End If
@@ -536,7 +534,6 @@ Partial Public Class FMmain
 
         ' Expansion is restored by ID, so a group whose ID is gone stays collapsed.
         For Each ツリーノード As TreeNode In 標準.GetAllNodes(Me.TVグループ.Nodes)
-            Dim ID As String = ツリーノード.Tag
             For Each 仮ID As String In 保存すべきグループIDList
                 If ツリーノード.Tag = 仮ID Then
                     If ツリーノード.IsExpanded = False Then
@@ -582,28 +579,28 @@ Partial Public Class FMmain
     ''' <summary>
     ''' These handlers record which list the context menu commands work on.
     ''' </summary>
-    Private Sub TV巡回５_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVメイン.MouseDown
+    Private Sub TVメイン_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVメイン.MouseDown
         一時どのリスト = 宣言.リスト種別.地域
     End Sub
 
-    Private Sub TV巡回１_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVお気に.MouseDown
+    Private Sub TVお気に_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVお気に.MouseDown
         一時どのリスト = 宣言.リスト種別.お気に
     End Sub
-    Private Sub TV巡回２_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TV巡回.MouseDown
+    Private Sub TV巡回_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TV巡回.MouseDown
         一時どのリスト = 宣言.リスト種別.巡回
     End Sub
-    Private Sub TV巡回３_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVスレッド.MouseDown
+    Private Sub TVスレッド_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVスレッド.MouseDown
         一時どのリスト = 宣言.リスト種別.スレッド
     End Sub
 
-    Private Sub TV巡回４_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVウェブ.MouseDown
+    Private Sub TVウェブ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVウェブ.MouseDown
         一時どのリスト = 宣言.リスト種別.ウェブ履歴
     End Sub
     Private Sub TVグループ_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TVグループ.MouseDown
         一時どのリスト = 宣言.リスト種別.グループ
         グループ展開中 = False
     End Sub
-    Private Sub TV巡回_NodeMouseClick(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs) _
+    Private Sub TV_NodeMouseClick(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs) _
     Handles TVお気に.NodeMouseClick, TV巡回.NodeMouseClick, TVスレッド.NodeMouseClick, TVウェブ.NodeMouseClick, TVメイン.NodeMouseClick, TVグループ.NodeMouseClick
         Dim TV As TreeView = CType(sender, TreeView)
         TV.SelectedNode = e.Node
