@@ -53,7 +53,7 @@ Module 共通
         Dim 戻り値 As String = 今のミリ秒() & 積上カウント.ToString
         Return 戻り値
     End Function
-#Region "1.固有"
+#Region "固有"
     ''' <summary>
     ''' Returns -1 off the site and 0 for an unknown page kind. Otherwise it gives 1 area top, 2
     ''' area menu, 3 board, 4 thread, 5 single reply. The first matching case wins.

@@ -67,8 +67,6 @@ Public Class ダウンロードダイアログ
         ' Rebuilds every row, which drops any selection; select rows only after this call.
         LV.Items.Clear()
 
-        Dim wカウンタ As Integer = 0
-
         For Each x In 俺のスレッドリスト
 
             Dim wLVItem = New ListViewItem()
@@ -222,11 +220,11 @@ Public Class ダウンロードダイアログ
             End If
 
             PBプログレス.Value = i + 1
-            Dim xカウンタ As Integer = 仮スレッド.ページ読込(i)       '1000
+            Dim 結果 As Integer = 仮スレッド.ページ読込(i)
 
             ' 1 goes on to the next page, 2 ends this thread, and any other value shows a notice
             ' but still goes on.
-            Select Case xカウンタ
+            Select Case 結果
                 Case 1
                 Case 2
                     Exit Sub

@@ -58,7 +58,7 @@ Public Class 設定ダイアログ
     Public Sub コマンドGMAIL開く()
         MsgBox("今からウェブメールのGMAILを開きます" & vbCrLf & "GMAILが開いたら、IMAPを有効にしてください")
         Dim 開くURL As String = "https://mail.google.com/mail/u/1/?ogbl#settings/fwdandpop"
-        Dim myProcess As Process = Process.Start(開くURL)
+        Process.Start(開くURL)
     End Sub
 
     ''' <summary>
@@ -95,7 +95,7 @@ Public Class 設定ダイアログ
 
     Public Sub Gmail設定方法PDFを見る()
         Dim 開くURL As String = "https://drive.google.com/file/d/FILE_ID_PLACEHOLDER/view?usp=sharing"
-        Dim myProcess As Process = Process.Start(開くURL)
+        Process.Start(開くURL)
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
@@ -115,7 +115,7 @@ Public Class 設定ダイアログ
 
         ' このPCの設定を開く ボタン
         Dim 開くURL As String = 宣言.パス_ファイル_マイドキュ内_設定保存先()
-        Dim myProcess As Process = Process.Start(開くURL)
+        Process.Start(開くURL)
 
     End Sub
 

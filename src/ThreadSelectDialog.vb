@@ -23,12 +23,12 @@ Public Class スレッド選択ダイアログ
         Dim ノード As New TreeNode("ダウンロード済みスレッド")
         TV.Nodes.Add(ノード)
 
-        For Each ホムペクラス In カレントリスト
-            Dim 文字 As String = ホムペクラス.リスト表示用タイトル()
+        For Each ホムペ In カレントリスト
+            Dim 文字 As String = ホムペ.リスト表示用タイトル()
             ' An empty title is shown as 取得エラー so the node still has text.
             If 文字 = "" Then 文字 = "取得エラー"
             Dim 仮 As New TreeNode(文字)
-            仮.Tag = ホムペクラス
+            仮.Tag = ホムペ
             ノード.Nodes.Add(仮)
         Next
 
@@ -48,8 +48,7 @@ Public Class スレッド選択ダイアログ
 
         For Each 子ノード As TreeNode In Tree.Nodes
             Try
-                Dim 親 As Boolean = 子ノード.Checked
-                If 親 = True Then
+                If 子ノード.Checked Then
                     ' Tag was set to the ホムペクラス in 画面更新.
                     Dim 相手ホムペ As ホムペクラス = 子ノード.Tag
                     決定ホムペリスト.Add(相手ホムペ)
